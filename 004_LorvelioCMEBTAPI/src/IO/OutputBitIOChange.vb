@@ -1,0 +1,6 @@
+Namespace IO
+    Namespace OutputBitIOChange
+        'Event delegate
+        Public Delegate Sub ChangeDelegate(ByVal e As Key, ByVal currentValue As Enumerations.OnOffStateEnum)
+    End Namespace
+End Namespace

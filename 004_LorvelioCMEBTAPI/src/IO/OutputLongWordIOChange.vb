@@ -1,0 +1,6 @@
+Namespace IO
+    Namespace OutputLongWordIOChange
+        'Event delegate
+        Public Delegate Sub ChangeDelegate(ByVal e As Key, ByVal currentValue As Integer)
+    End Namespace
+End Namespace

@@ -1,0 +1,8 @@
+Namespace Program
+
+    Namespace ToolLife
+        'Event delegate  
+        Public Delegate Sub ChangedDelegate(ByVal e As Key, ByVal currentValue As Double)
+    End Namespace
+
+End Namespace

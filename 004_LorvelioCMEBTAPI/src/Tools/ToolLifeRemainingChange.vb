@@ -1,0 +1,8 @@
+Namespace Tools
+
+    Namespace ToolLifeRemainingChange
+        'Event delegate  
+        Public Delegate Sub ChangedDelegate(ByVal e As Key, ByVal currentValue As Integer)
+    End Namespace
+
+End Namespace
