@@ -2,7 +2,6 @@ using System;
 using System.Runtime.InteropServices;
 using System.Runtime.InteropServices.ComTypes;
 using System.Collections;
-using System.Windows.Forms;
 using System.Security.Permissions;
 
 namespace Qs_stat

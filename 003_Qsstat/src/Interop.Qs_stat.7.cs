@@ -14,7 +14,6 @@ namespace Qs_stat
     [Guid("BF95CF3A-954B-11D4-B1A1-00105AD88C31")]
     [ComImport()]
     [CoClass(typeof(TQsstatRemoteControlClass))]
-    [ComSourceInterfaces("Qs_stat.IQsEvents\0\0")]
     public interface TQsstatRemoteControl : ITQsstatRemoteControl, IQsEvents_Event
     {
     }
@@ -424,6 +423,25 @@ namespace Qs_stat
         [MethodImpl(MethodImplOptions.InternalCall)]
         [DispId(74)]
         public virtual extern void GetDestraResult([In] int handle, [In] int Part_Nr, [In] int Char_Nr, [In] int Group_Nr, [In] int ResultKey, [In] int ResultSubKey, [In] int OutputType, [In] int TransformationType, [In] int reserve1, [In] int reserve2, [MarshalAs(UnmanagedType.BStr)] out string StatResult_str1, [MarshalAs(UnmanagedType.BStr)] out string StatResult_str2, [MarshalAs(UnmanagedType.BStr)] out string StatResult_str3, [MarshalAs(UnmanagedType.BStr)] out string StatResult_str4, [MarshalAs(UnmanagedType.BStr)] out string StatResult_str5, out int OutputCount, out double StatResult_dbl1, out double StatResult_dbl2, out double StatResult_dbl3, out double StatResult_dbl4, out double StatResult_dbl5);
+
+        // The events of IQsEvents, raised by the server through its connection point.
+        public virtual extern event IQsEvents_OnGetAliveStateEventHandler OnGetAliveState;
+        public virtual extern event IQsEvents_OnDataAvailEventHandler OnDataAvail;
+        public virtual extern event IQsEvents_OnQSSTATInitializedEventHandler OnQSSTATInitialized;
+        public virtual extern event IQsEvents_OnEvaluationDoneEventHandler OnEvaluationDone;
+        public virtual extern event IQsEvents_OnErrorEventHandler OnError;
+        public virtual extern event IQsEvents_OnStatisticalAlarmEventHandler OnStatisticalAlarm;
+        public virtual extern event IQsEvents_OnSystemAlarmEventHandler OnSystemAlarm;
+        public virtual extern event IQsEvents_OnUploadProgressEventHandler OnUploadProgress;
+        public virtual extern event IQsEvents_OnDataAvailExtEventHandler OnDataAvailExt;
+        public virtual extern event IQsEvents_OnEvaluationDoneExtEventHandler OnEvaluationDoneExt;
+        public virtual extern event IQsEvents_OnStatisticalAlarmExtEventHandler OnStatisticalAlarmExt;
+        public virtual extern event IQsEvents_OnSystemAlarmExtEventHandler OnSystemAlarmExt;
+        public virtual extern event IQsEvents_OnQueryOpenEventHandler OnQueryOpen;
+        public virtual extern event IQsEvents_OnStatisticalAlarmExtVAEventHandler OnStatisticalAlarmExtVA;
+        public virtual extern event IQsEvents_OnApplicationCloseEventHandler OnApplicationClose;
+        public virtual extern event IQsEvents_OnDataSourceBeforeCloseEventHandler OnDataSourceBeforeClose;
+        public virtual extern event IQsEvents_OnSavingDoneEventHandler OnSavingDone;
     }
 }
 

@@ -41,14 +41,15 @@ namespace Qs_stat
         /// </summary>
         public int m_dwCookie;
 
-        public void OnGetAliveState(ref int a)
+        public void OnGetAliveState(out int a)
         {
+            a = 0;
             // An exception thrown by the handler is not caught here and propagates back across the
             // COM call.
             if (m_OnGetAliveStateDelegate != null)
             {
                 // The delegate takes this as out, so a handler must assign it, and that value goes
-                // back to the caller. With no handler, the ref value returns unchanged.
+                // back to the caller. With no handler, 0 goes back.
                 m_OnGetAliveStateDelegate(out a);
                 return;
             }

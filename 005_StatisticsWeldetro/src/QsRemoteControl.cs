@@ -61,7 +61,7 @@ namespace Statistics.Weldetro
                         return false;
                     }
                 }
-                _qsStatServer.ClientConnect(ref _qsHandle, (int)_qsModule, _qsLanguage, _qsUID, _qsPWD);
+                _qsStatServer.ClientConnect(out _qsHandle, (int)_qsModule, _qsLanguage, _qsUID, _qsPWD);
                 Console.WriteLine("ClientConnect -- Handle: {0}, module:{1}, language:{2}, Userid:{3}", _qsHandle, _qsModule, _qsLanguage, _qsUID);
                 // The server reports a failed connect through a handle that is not positive, so
                 // the result depends on the handle and not on the call returning.
@@ -143,7 +143,7 @@ namespace Statistics.Weldetro
                 }
                 // The 1 passed before the index is used the same way in the other
                 // per-characteristic calls. _qsGraphicSub is not used by this call.
-                _qsStatServer.GetGraphic(_qsHandle, (int)_qsGraphic, 1, indexOfChar, width, height, ref bmpObj);
+                _qsStatServer.GetGraphic(_qsHandle, (int)_qsGraphic, 1, indexOfChar, width, height, out bmpObj);
                 return bmpObj != null;
             }
             catch
@@ -159,7 +159,7 @@ namespace Statistics.Weldetro
             {
                 if (_qsHandle <= 0) do { return false; } while (false);
                 int index = 0;
-                _qsStatServer?.GetGraphicExt(_qsHandle, graphicNr, graphicSubNr, 1,charNr1, 0,0,0, 1,charNr2, 0,0,0, width, height, 0,0,0, index, ref bmpObj);
+                _qsStatServer?.GetGraphicExt(_qsHandle, graphicNr, graphicSubNr, 1,charNr1, 0,0,0, 1,charNr2, 0,0,0, width, height, 0,0,0, index, out bmpObj);
                 return bmpObj != null;
             }
             catch
@@ -181,8 +181,8 @@ namespace Statistics.Weldetro
                 {
                     // The column used for the value lookup is taken from the capability global
                     // info for this characteristic.
-                    _qsStatServer.GetGlobalInfo(_qsHandle, 1, indexOfChar, (int)QsTokens.qsGlobalInfo.qsgiCap, ref kColumn);
-                    _qsStatServer.GetValueInfo(_qsHandle, kField, 1, indexOfChar, kColumn, (byte)0, ref val);
+                    _qsStatServer.GetGlobalInfo(_qsHandle, 1, indexOfChar, (int)QsTokens.qsGlobalInfo.qsgiCap, out kColumn);
+                    _qsStatServer.GetValueInfo(_qsHandle, kField, 1, indexOfChar, kColumn, (byte)0, out val);
                     // Double.Parse uses the current culture, so a server string formatted for
                     // another culture throws and the method returns NaN.
                     return Double.Parse(val);
@@ -202,7 +202,7 @@ namespace Statistics.Weldetro
             try
             {
                 // The name is always requested through qsclName, and kField is not used.
-                _qsStatServer.GetCharInfo(_qsHandle, (int)QsTokens.qsSearchID.qsclName, 1, indexOfChar, ref val);
+                _qsStatServer.GetCharInfo(_qsHandle, (int)QsTokens.qsSearchID.qsclName, 1, indexOfChar, out val);
 
                 return val;
             }
@@ -219,7 +219,7 @@ namespace Statistics.Weldetro
             if (_qsHandle <= 0) return null;
             string sID = String.Empty;
             double dG = Double.NaN;
-            this._qsStatServer.GetStatResult(_qsHandle, resultKey, 1, indexOfChar, (byte)0, ref sID, ref dG);
+            this._qsStatServer.GetStatResult(_qsHandle, resultKey, 1, indexOfChar, (byte)0, out sID, out dG);
             return new StatResult(sID, dG);
         }
 
@@ -231,7 +231,7 @@ namespace Statistics.Weldetro
                 // The language is stored before the server call, so a later connect uses it even
                 // if SetLanguage fails.
                 _qsLanguage = langID;
-                _qsStatServer.SetLanguage(_qsHandle, langID, ref ErrCode);
+                _qsStatServer.SetLanguage(_qsHandle, langID, out ErrCode);
             }
             catch
             {
@@ -276,7 +276,7 @@ namespace Statistics.Weldetro
                 // The handle is cleared before ClientConnect, so a failed connect leaves 0 and the
                 // handle checks elsewhere then treat the session as closed.
                 _qsHandle = 0;
-                _qsStatServer.ClientConnect(ref _qsHandle, (int)_qsModule, _qsLanguage, _qsUID, _qsPWD);
+                _qsStatServer.ClientConnect(out _qsHandle, (int)_qsModule, _qsLanguage, _qsUID, _qsPWD);
             }
         }
 
@@ -285,7 +285,7 @@ namespace Statistics.Weldetro
             string sVersion = null;
             if (_qsStatServer != null)
             {
-                _qsStatServer.QsstatVersion(_qsHandle, ref sVersion);
+                _qsStatServer.QsstatVersion(_qsHandle, out sVersion);
                 Console.WriteLine("Get version of Qstats... {0}", sVersion);
                 return sVersion;
             }
@@ -347,7 +347,7 @@ namespace Statistics.Weldetro
                 if (_qsStatServer != null)
                 {
                     int tokenNr = type == 1 ? (int)QsTokens.qsGlobalInfo.qsgiBase : (int)QsTokens.qsGlobalInfo.qsgiAdd;
-                    _qsStatServer.GetGlobalInfo(_qsHandle, 0, 0, tokenNr, ref licCheck);
+                    _qsStatServer.GetGlobalInfo(_qsHandle, 0, 0, tokenNr, out licCheck);
                 }
                 // Only a zero result counts as licensed. licCheck stays at -1 when the server
                 // object is null, so the method returns false in that case.
