@@ -232,7 +232,7 @@ Friend Class CConnectionEngine
 
     Public ReadOnly Property iOperatingReport() As IOperatingReport
         Get
-            Return m_IOperationHistory
+            Return m_IOperatingReport
         End Get
     End Property
 
@@ -324,7 +324,7 @@ Friend Class CConnectionEngine
         End Set
     End Property
 
-    Public Sub FireEventDelegate(ByVal del As [Delegate], ByVal params() As Object)
+    Public Sub FireEventDelegate(ByVal del As [Delegate], ByVal ParamArray params() As Object)
         Try
             If (SyncInvokeObject IsNot Nothing) Then
                 SyncInvokeObject.Invoke(del, params)

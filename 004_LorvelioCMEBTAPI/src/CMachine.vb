@@ -161,7 +161,7 @@ Public Class CMachine
         m_IMachine.AddZeroOffset(enAxisIndex, dblValue, m_enDataUnit)
     End Sub
     Public Sub CalZeroOffset(ByVal enAxisIndex As Enumerations.AxisIndexEnum, ByVal dblValue As Double)
-        m_IMachine.AddZeroOffset(enAxisIndex, dblValue, m_enDataUnit)
+        m_IMachine.CalZeroOffset(enAxisIndex, dblValue, m_enDataUnit)
     End Sub
     Public Sub InputMDI(ByVal strMDICommand As String)
         m_IMachine.InputMDI(strMDICommand)
