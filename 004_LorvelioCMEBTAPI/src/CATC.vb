@@ -265,7 +265,7 @@ Public Class CATC
     ''' -----------------------------------------------------------------------------
     Public Function GetMagazineType() As MagazineTypeEnum
 
-        Return CType(m_IATC.GetATCType, MagazineTypeEnum)
+        Return CType(m_IATC.GetMagazineType, MagazineTypeEnum)
 
     End Function
     ''' -----------------------------------------------------------------------------
@@ -327,7 +327,7 @@ Public Class CATC
     ''' <param name="intToolNo">Input. Next tool No.</param>
     ''' -----------------------------------------------------------------------------
     Public Sub SetNextTool(ByVal intToolNo As Integer)
-        m_IATC.SetActualTool(intToolNo, Enumerations.ToolAttributeEnum.None)
+        m_IATC.SetNextTool(intToolNo)
     End Sub
     ''' -----------------------------------------------------------------------------
     ''' <summary>

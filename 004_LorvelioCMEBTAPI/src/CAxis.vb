@@ -99,7 +99,7 @@ Public Class CAxis
     ''' <param name="dblValue"> Input. Variable limit value.</param>
     ''' -----------------------------------------------------------------------------
     Public Sub SetUserParameterVariableLimit(ByVal enVariableLimit As UserParameterVariableLimitEnum, ByVal enAxisIndex As AxisIndexEnum, ByVal dblValue As Double)
-        m_IAxis.SetUserParameterVariableLimit(enVariableLimit, enAxisIndex, m_enDataUnit, CType(dblValue, DataUnitEnum))
+        m_IAxis.SetUserParameterVariableLimit(enVariableLimit, enAxisIndex, dblValue, m_enDataUnit)
     End Sub
     ''' -----------------------------------------------------------------------------
     ''' <summary>

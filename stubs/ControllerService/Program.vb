@@ -41,7 +41,11 @@ Module Program
 
     Dim line As String = Console.ReadLine()
     While line IsNot Nothing
-      If line.Trim().Length > 0 Then ServiceObject.State.Input(line)
+      Try
+        If line.Trim().Length > 0 Then ServiceObject.State.Input(line)
+      Catch ex As Exception
+        Console.WriteLine("Not taken: {0}", ex.Message)
+      End Try
       line = Console.ReadLine()
     End While
     System.Threading.Thread.Sleep(System.Threading.Timeout.Infinite)
