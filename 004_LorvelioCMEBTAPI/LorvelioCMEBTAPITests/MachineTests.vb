@@ -9,23 +9,11 @@ Public Class MachineTests
 
   Public Sub New(ByVal standIn As StandIn)
     m_standIn = standIn
-    Dim connection As New CMachineConnection(Nothing)
-    connection.Connect()
-    m_machine = New CMachine(connection)
+    m_machine = New CMachine(StandIn.Connection())
   End Sub
 
   Private Sub Received(ByVal what As Object)
-    SyncLock m_received
-      m_received.Add(what.ToString())
-    End SyncLock
-  End Sub
-
-  Private Sub WaitForReceived(ByVal what As String)
-    StandIn.WaitFor(Function()
-                      SyncLock m_received
-                        Return m_received.Contains(what)
-                      End SyncLock
-                    End Function)
+    m_received.Add(what.ToString())
   End Sub
 
   <Fact>
@@ -46,19 +34,16 @@ Public Class MachineTests
     Assert.Equal(50.8, m_machine.GetZeroOffset(AxisIndexEnum.Y_Axis), 9)
 
     m_machine.InputMDI("G00 X0 Y0")
-    StandIn.WaitFor(Function() m_standIn.Output.Contains("IMachine.InputMDI G00 X0 Y0"))
+    Assert.Contains("IMachine.InputMDI G00 X0 Y0", m_standIn.Output)
 
-    m_standIn.Input("IMachine.OperationMode = 1")
-    m_standIn.Input("IMachine.PanelMode = 4")
-    m_standIn.Input("IMachine.CurrentAlarm = 2001;1;3;A;Door open;Door 1;D")
-    m_standIn.Input("IMachine.ExecutionMode = 1")
-    StandIn.WaitFor(Function() m_machine.GetExecutionMode() = ExecutionModeEnum.Running)
+    m_standIn.Input("IMachine.OperationMode = 1", "IMachine.PanelMode = 4", "IMachine.ExecutionMode = 1",
+                    "IMachine.CurrentAlarm = 2001;1;3;A;Door open;Door 1;D", "IMachine.OperationUnitSystemDisplay = 1")
+    Assert.Equal(ExecutionModeEnum.Running, m_machine.GetExecutionMode())
     Assert.Equal(OperationModeEnum.MDI, m_machine.GetOperationMode())
     Assert.Equal(PanelModeEnum.ParameterSetup, m_machine.GetPanelMode())
+    Assert.Equal(1, m_machine.GetOperationUnitSystemDisplay())
     Assert.Equal(New CCurrentAlarm(2001, CType(1, OSPAlarmLevelEnum), 3, "A", "Door open", "Door 1", "D"), m_machine.GetCurrentAlarm())
     m_standIn.Input("IMachine.CurrentAlarm =")
-    m_standIn.Input("IMachine.ExecutionMode = 0")
-    StandIn.WaitFor(Function() m_machine.GetExecutionMode() = ExecutionModeEnum.NotRun)
     Assert.Null(m_machine.GetCurrentAlarm())
   End Sub
 
@@ -68,11 +53,7 @@ Public Class MachineTests
     m_machine.OperationModeChangeRegistration(AddressOf Received, EventRegistrationEnum.add)
     m_machine.PanelModeChangeRegistration(AddressOf Received, EventRegistrationEnum.add)
     m_machine.CurrentAlarmChangeRegistration(Sub(alarm) Received(alarm.AlarmMessage), EventRegistrationEnum.add)
-    m_standIn.Input("IMachine.ExecutionMode = 1")
-    m_standIn.Input("IMachine.OperationMode = 2")
-    m_standIn.Input("IMachine.PanelMode = 7")
-    m_standIn.Input("IMachine.CurrentAlarm = 2002;1;0;B;Low oil;;")
-    WaitForReceived("Low oil")
+    m_standIn.Input("IMachine.ExecutionMode = 1", "IMachine.OperationMode = 2", "IMachine.PanelMode = 7", "IMachine.CurrentAlarm = 2002;1;0;B;Low oil;;")
     Assert.Equal({"Running", "Manual", "MacMan", "Low oil"}, m_received)
     m_machine.Dispose()
   End Sub
@@ -85,28 +66,22 @@ Public Class MachineTests
     m_machine.ScanningInterval = 5
     m_machine.PanelModeChangeRegistration(Sub(mode) Received("every 5: " & mode.ToString()), EventRegistrationEnum.add)
     m_standIn.Input("IMachine.PanelMode = 1")
-    WaitForReceived("MDI")
-    WaitForReceived("every 5: MDI")
+    Assert.Equal({"MDI", "every 5: MDI"}, m_received)
 
     ' Removing the interval-5 key leaves the first one.
     m_machine.PanelModeChangeRegistration(Nothing, EventRegistrationEnum.remove)
     m_machine.ExecutionModeChangeRegistration(AddressOf Received, EventRegistrationEnum.add)
-    m_machine.ScanningInterval = 1
-    m_standIn.Input("IMachine.PanelMode = 2")
-    m_standIn.Input("IMachine.ExecutionMode = 1")
-    m_standIn.Input("IMachine.ExecutionMode = 0")
-    WaitForReceived("NotRun")
+    m_standIn.Input("IMachine.PanelMode = 2", "IMachine.ExecutionMode = 1", "IMachine.ExecutionMode = 0")
     Assert.Equal({"MDI", "every 5: MDI", "Manual", "Running", "NotRun"}, m_received)
 
     ' removeAll drops every key of the kind, whatever its interval.
     m_machine.PanelModeChangeRegistration(Nothing, EventRegistrationEnum.removeAll)
     m_machine.ExecutionModeChangeRegistration(Nothing, EventRegistrationEnum.removeAll)
     m_machine.OperationModeChangeRegistration(AddressOf Received, EventRegistrationEnum.add)
-    m_standIn.Input("IMachine.PanelMode = 0")
-    m_standIn.Input("IMachine.ExecutionMode = 1")
-    m_standIn.Input("IMachine.OperationMode = 0")
-    WaitForReceived("Auto")
+    m_standIn.Input("IMachine.PanelMode = 0", "IMachine.ExecutionMode = 1", "IMachine.OperationMode = 0")
     Assert.Equal(6, m_received.Count)
+    Assert.Equal("Auto", m_received.Last())
+    Assert.Throws(Of NotSupportedException)(Sub() m_machine.ScanningInterval = 0)
     m_machine.Dispose()
   End Sub
 End Class

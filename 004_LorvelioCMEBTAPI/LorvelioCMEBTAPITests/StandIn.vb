@@ -24,10 +24,14 @@ Public Class StandIn
     WaitFor(Function() Output.Any(Function(line) line.StartsWith("Controller service stand-in")))
   End Sub
 
-  ''' <summary>A line of operator input.</summary>
-  Public Sub Input(ByVal line As String)
-    m_process.StandardInput.WriteLine(line)
+  ''' <summary>Operator input, line by line; returns once the stand-in has taken every line.</summary>
+  Public Sub Input(ByVal ParamArray lines() As String)
+    Dim taken As Integer = Output.Count(Function(line) line.StartsWith("Taken: "))
+    For Each line As String In lines
+      m_process.StandardInput.WriteLine(line)
+    Next
     m_process.StandardInput.Flush()
+    WaitFor(Function() Output.Count(Function(line) line.StartsWith("Taken: ")) >= taken + lines.Length)
   End Sub
 
   Public ReadOnly Property Output As String()
@@ -37,6 +41,13 @@ Public Class StandIn
       End SyncLock
     End Get
   End Property
+
+  ''' <summary>A connection to the local service, over IPC.</summary>
+  Public Shared Function Connection() As CMachineConnection
+    Dim machine As New CMachineConnection(Nothing)
+    machine.Connect()
+    Return machine
+  End Function
 
   Public Shared Sub WaitFor(ByVal condition As Func(Of Boolean))
     Dim deadline As DateTime = DateTime.Now.AddSeconds(20)

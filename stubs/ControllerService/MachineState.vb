@@ -58,7 +58,7 @@ Public Class MachineState
       Dim named() As ParameterInfo = parameters.Where(Function(p) p.Name.EndsWith("Value")).OrderBy(Function(p) p.ParameterType.IsEnum).ToArray()
       valueIndex = If(named.Length > 0, named(0).Position, Array.FindLastIndex(parameters, Function(p) p.Position <> unitIndex AndAlso Not p.IsOptional))
     End If
-    Dim indexes As List(Of Object) = Enumerable.Range(0, args.Length).Where(Function(i) i <> unitIndex AndAlso i <> valueIndex).Select(Function(i) args(i)).ToList()
+    Dim indexes As List(Of Object) = Enumerable.Range(0, args.Length).Where(Function(i) i <> unitIndex AndAlso i <> valueIndex AndAlso Not parameters(i).IsOptional).Select(Function(i) args(i)).ToList()
 
     Select Case area & name
       Case "IATC.RegisterToolPot"
@@ -265,14 +265,17 @@ Public Class MachineState
       Dim parts() As String = CStr(value).Split(";"c)
       If parts.All(Function(p) p.Contains("=")) Then
         Dim record As Object = Activator.CreateInstance(type)
+        Dim fields As New List(Of MemberInfo)
+        Dim values As New List(Of Object)
         For Each part As String In parts
           Dim pair() As String = part.Split({"="c}, 2)
           Dim field As FieldInfo = type.GetField(pair(0).Trim())
           Dim prop As PropertyInfo = type.GetProperty(pair(0).Trim())
-          If field IsNot Nothing Then field.SetValue(record, ConvertTo(pair(1), field.FieldType))
+          If field IsNot Nothing Then fields.Add(field) : values.Add(ConvertTo(pair(1), field.FieldType))
           If prop IsNot Nothing Then prop.SetValue(record, ConvertTo(pair(1), prop.PropertyType))
         Next
-        Return record
+        ' Fields are filled in one call, which also serves a structure (passed here as a copy).
+        Return Runtime.Serialization.FormatterServices.PopulateObjectMembers(record, fields.ToArray(), values.ToArray())
       End If
       Dim ctor As ConstructorInfo = type.GetConstructors().First(Function(c) c.GetParameters().Length = parts.Length)
       Return ctor.Invoke(ctor.GetParameters().Select(Function(p) ConvertTo(parts(p.Position), p.ParameterType)).ToArray())

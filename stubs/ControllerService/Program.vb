@@ -43,6 +43,7 @@ Module Program
     While line IsNot Nothing
       Try
         If line.Trim().Length > 0 Then ServiceObject.State.Input(line)
+        Console.WriteLine("Taken: {0}", line)
       Catch ex As Exception
         Console.WriteLine("Not taken: {0}", ex.Message)
       End Try
