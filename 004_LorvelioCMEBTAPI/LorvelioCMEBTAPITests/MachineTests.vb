@@ -34,7 +34,7 @@ Public Class MachineTests
     Assert.Equal(50.8, m_machine.GetZeroOffset(AxisIndexEnum.Y_Axis), 9)
 
     m_machine.InputMDI("G00 X0 Y0")
-    Assert.Contains("IMachine.InputMDI G00 X0 Y0", m_standIn.Output)
+    m_standIn.Printed("IMachine.InputMDI G00 X0 Y0")
 
     m_standIn.Input("IMachine.OperationMode = 1", "IMachine.PanelMode = 4", "IMachine.ExecutionMode = 1",
                     "IMachine.CurrentAlarm = 2001;1;3;A;Door open;Door 1;D", "IMachine.OperationUnitSystemDisplay = 1")

@@ -34,6 +34,11 @@ Public Class StandIn
     WaitFor(Function() Output.Count(Function(line) line.StartsWith("Taken: ")) >= taken + lines.Length)
   End Sub
 
+  ''' <summary>Waits until the stand-in has printed this line.</summary>
+  Public Sub Printed(ByVal line As String)
+    WaitFor(Function() Output.Contains(line))
+  End Sub
+
   Public ReadOnly Property Output As String()
     Get
       SyncLock m_output
