@@ -7,7 +7,7 @@
 #include <stdio.h>
 #include <stdlib.h>
 
-#define LICLIB_NO_SERVER (-15)
+#define LICLIB_REFUSED (-1)
 
 typedef struct {
     char error[512];
@@ -30,9 +30,9 @@ int lc_checkout(job_t *job, const char *feature, const char *version, int licenc
 {
     (void)licences; (void)flag; (void)vendor_code; (void)dup_group;
     snprintf(job->error, sizeof job->error,
-             "Cannot connect to license server system (%d): feature %s, version %s refused",
-             LICLIB_NO_SERVER, feature, version);
-    return LICLIB_NO_SERVER;
+             "The licence server refused the check-out (%d): feature %s, version %s refused",
+             LICLIB_REFUSED, feature, version);
+    return LICLIB_REFUSED;
 }
 
 void lc_checkin(job_t *job, const char *feature, int keep_connection)
