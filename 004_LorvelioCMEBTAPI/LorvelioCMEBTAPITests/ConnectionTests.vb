@@ -46,11 +46,19 @@ Public Class ConnectionTests
   End Sub
 
   Private Shared Function ConnectWhereNothingListens(ByVal address As String) As Object
-    ' Stands for a port setting that no service listens on.
-    GetType(CConnectionEngine).GetField("s_intPortNumber", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, 8006)
-    Dim connection As New CMachineConnection(address)
-    connection.Connect()
-    Return connection.Connected
+    ' The port setting, in a registry of this test's own, names a port above the default range
+    ' that no service listens on.
+    Dim registry As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Guid.NewGuid().ToString())
+    Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", registry)
+    Try
+      Microsoft.Win32.Registry.LocalMachine.CreateSubKey("SOFTWARE\VELNENEX\Thinc-API").SetValue("port", "9007")
+      Dim connection As New CMachineConnection(address)
+      connection.Connect()
+      Return connection.Connected
+    Finally
+      Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", Nothing)
+      System.IO.Directory.Delete(registry, True)
+    End Try
   End Function
 
   <Fact>
@@ -58,5 +66,7 @@ Public Class ConnectionTests
     Dim refused = Assert.Throws(Of ApplicationException)(Sub() StandIn.InOwnDomain(AddressOf ConnectWhereNothingListens, "127.0.0.6"))
     Assert.StartsWith("Unable to connect to", refused.Message)
     Assert.Contains("IP Address = 127.0.0.6", refused.Message)
+    ' The client's own channel opens on a port of the setting's range, so the refusal is the service's.
+    Assert.DoesNotContain("No port is available", refused.Message)
   End Sub
 End Class

@@ -103,5 +103,7 @@ Public Class ParameterTests
     Assert.Equal(70005, parameters.GetNCOptionalParameterLongWord(8))
     Assert.Equal(OnOffStateEnum.ON, parameters.GetNCOptionalParameterBit(8, 3))
     Assert.Equal(OnOffStateEnum.OFF, parameters.GetNCOptionalParameterBit(8, 4))
+    ' Bit 3 under index 8 and bit 3 under index 9 are two bits, so their keys differ.
+    Assert.NotEqual(New OptionalParameter.OptionalParameterBit.Key(8, 3), New OptionalParameter.OptionalParameterBit.Key(9, 3))
   End Sub
 End Class

@@ -43,6 +43,8 @@ Public Class MachineTests
     Assert.Equal(PanelModeEnum.ParameterSetup, m_machine.GetPanelMode())
     Assert.Equal(1, m_machine.GetOperationUnitSystemDisplay())
     Assert.Equal(New CCurrentAlarm(2001, CType(1, OSPAlarmLevelEnum), 3, "A", "Door open", "Door 1", "D"), m_machine.GetCurrentAlarm())
+    ' Equal alarms hash alike, so a set keeps one of them.
+    Assert.Single(New HashSet(Of CCurrentAlarm)({m_machine.GetCurrentAlarm(), m_machine.GetCurrentAlarm()}))
     m_standIn.Input("IMachine.CurrentAlarm =")
     Assert.Null(m_machine.GetCurrentAlarm())
   End Sub

@@ -46,6 +46,7 @@ Friend Class CConnectionEngine
                 Dim strPort As String = rk.GetValue("port").ToString
                 If IsNumeric(strPort) Then
                     s_intPortNumber = CInt(strPort)
+                    s_intPortMax = s_intPortNumber + 255
                 End If
             End If
         Catch ex As Exception
@@ -384,15 +385,17 @@ Friend Class CConnectionEngine
             Properties.Add("portName", "ClientPort" & m_strId)
             Properties.Add("port", CStr(s_intPortNumber))
             Properties.Add("exclusiveAddressUse", "false")
-            Properties.Add("typeFilterLevel", TypeFilterLevel.Full.ToString)
+            Properties.Add("typeFilterLevel", TypeFilterLevel.Low.ToString)
             Properties.Add("name", "ebtapiClientChan")
 
             Dim clientProvider As New BinaryClientFormatterSinkProvider()
 
 
             'Set up server channel
+            ' The service calls back with keys, numbers, enums and alarms only, which the low filter
+            ' level takes; it refuses the object references and delegates that a peer could send.
             Dim serverProvider As New BinaryServerFormatterSinkProvider()
-            serverProvider.TypeFilterLevel = System.Runtime.Serialization.Formatters.TypeFilterLevel.Full
+            serverProvider.TypeFilterLevel = System.Runtime.Serialization.Formatters.TypeFilterLevel.Low
 
             If (ct = ChannelTypeEnum.IPC) Then
                 SetupIPCChannel(Properties, clientProvider, serverProvider)
@@ -452,6 +455,7 @@ Friend Class CConnectionEngine
     Private Sub SetupTCPChannel(ByVal properties As Dictionary(Of String, String), ByVal clientProvider As BinaryClientFormatterSinkProvider, ByVal serverProvider As BinaryServerFormatterSinkProvider)
         Dim intPort As Integer = s_intPortNumber
         Dim blnConnected As Boolean = False
+        Dim exLast As Exception = Nothing
 
         Dim lstProviders As New List(Of SinkProviderData)
 
@@ -490,12 +494,13 @@ Friend Class CConnectionEngine
                 logDebug.LogMessage("Connected via TCP on port " & intPort.ToString, EventLogEntryType.Information, logDebug.LoggingTypeEnum.Info)
                 Exit While
             Catch ex As Exception
+                exLast = ex
                 intPort += 1
             End Try
         End While
 
         If Not blnConnected Then
-            Throw New ApplicationException(String.Format("Unable to setup TCP connection - No port is available from {0} to {1})", s_intPortNumber.ToString, s_intPortMax.ToString))
+            Throw New ApplicationException(String.Format("Unable to setup TCP connection - No port is available from {0} to {1})", s_intPortNumber.ToString, s_intPortMax.ToString), exLast)
         End If
     End Sub
 #End Region

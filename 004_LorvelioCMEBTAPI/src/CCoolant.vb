@@ -21,7 +21,7 @@ Public Class CCoolant
     Private disposed As Boolean = False
 
     'Variable
-    Private Shared m_ICoolant As Coolant.ICoolant
+    Private m_ICoolant As Coolant.ICoolant
     Private m_strClientId As String = Guid.NewGuid.ToString
     ''' -----------------------------------------------------------------------------
     ''' <summary>

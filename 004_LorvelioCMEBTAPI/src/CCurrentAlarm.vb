@@ -202,5 +202,14 @@ Imports System.Runtime.InteropServices
         Return True
     End Function
 
+    ''' <summary>
+    ''' Combines the six fields Equals compares, with Nothing taken as an empty string as there, so
+    ''' equal alarms hash alike.
+    ''' </summary>
+    Public Overrides Function GetHashCode() As Integer
+        Return Me.AlarmNumber Xor Me.ObjectNumber Xor If(Me.AlarmCharacterString, "").GetHashCode() _
+            Xor If(Me.AlarmCode, "").GetHashCode() Xor If(Me.AlarmMessage, "").GetHashCode() Xor If(Me.ObjectMessage, "").GetHashCode()
+    End Function
+
 End Class
 #End Region

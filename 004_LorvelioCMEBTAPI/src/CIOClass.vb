@@ -449,35 +449,35 @@ Partial Public Class CIO
         If Not Me.disposed Then
             If disposing Then
                 ' The flag is set only when called with disposing True. The release steps
-                ' below run whether or not it was already set.
+                ' below run only while it is not yet set, so a second Dispose repeats none.
                 disposed = True
             End If
 
-        End If
-        ' Each kind is unregistered remotely by client id before its local handler is
-        ' detached. Any exception ends the sequence at that step, so the later kinds are
-        ' neither unregistered nor detached.
-        Try
-            ' removeAll takes no key, so Nothing is passed. The client id alone selects what
-            ' is removed.
-            m_iIO.InputBitIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
-            RemoveHandler m_shimInputBitIOChange.RemoteObjectEvent, AddressOf FireInputBitIOChange
-            m_iIO.OutputBitIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
-            RemoveHandler m_shimOutputBitIOChange.RemoteObjectEvent, AddressOf FireOutputBitIOChange
-            m_iIO.InputWordIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
-            RemoveHandler m_shimInputWordIOChange.RemoteObjectEvent, AddressOf FireInputWordIOChange
-            m_iIO.OutputWordIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
-            RemoveHandler m_shimOutputWordIOChange.RemoteObjectEvent, AddressOf FireOutputWordIOChange
-            m_iIO.InputLongWordIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
-            RemoveHandler m_shimInputLongWordIOChange.RemoteObjectEvent, AddressOf FireInputLongWordIOChange
-            m_iIO.OutputLongWordIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
-            RemoveHandler m_shimOutputLongWordIOChange.RemoteObjectEvent, AddressOf FireOutputLongWordIOChange
+            ' Each kind is unregistered remotely by client id before its local handler is
+            ' detached. Any exception ends the sequence at that step, so the later kinds are
+            ' neither unregistered nor detached.
+            Try
+                ' removeAll takes no key, so Nothing is passed. The client id alone selects what
+                ' is removed.
+                m_iIO.InputBitIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
+                RemoveHandler m_shimInputBitIOChange.RemoteObjectEvent, AddressOf FireInputBitIOChange
+                m_iIO.OutputBitIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
+                RemoveHandler m_shimOutputBitIOChange.RemoteObjectEvent, AddressOf FireOutputBitIOChange
+                m_iIO.InputWordIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
+                RemoveHandler m_shimInputWordIOChange.RemoteObjectEvent, AddressOf FireInputWordIOChange
+                m_iIO.OutputWordIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
+                RemoveHandler m_shimOutputWordIOChange.RemoteObjectEvent, AddressOf FireOutputWordIOChange
+                m_iIO.InputLongWordIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
+                RemoveHandler m_shimInputLongWordIOChange.RemoteObjectEvent, AddressOf FireInputLongWordIOChange
+                m_iIO.OutputLongWordIOChangeEventRegistration(Nothing, m_strClientId, EventRegistrationEnum.removeAll)
+                RemoveHandler m_shimOutputLongWordIOChange.RemoteObjectEvent, AddressOf FireOutputLongWordIOChange
 
-        Catch ex As Exception
-            ' Failures here are logged as errors and not rethrown, so Dispose never throws
-            ' from these steps.
-            logDebug.LogException(ex, "An exception occurred while disposing a CIO instance.", EventLogEntryType.Error)
-        End Try
+            Catch ex As Exception
+                ' Failures here are logged as errors and not rethrown, so Dispose never throws
+                ' from these steps.
+                logDebug.LogException(ex, "An exception occurred while disposing a CIO instance.", EventLogEntryType.Error)
+            End Try
+        End If
 
     End Sub
 

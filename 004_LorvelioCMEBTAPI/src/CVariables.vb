@@ -13,6 +13,8 @@ Public Class CVariables
     Private m_strClientId As String = Guid.NewGuid.ToString()
     Private m_CommonVariableChangeShim As Variables.CommonVariable.Shim
     Private m_dictCommonVariableChange As New Dictionary(Of Variables.CommonVariable.Key, CommonVariableChangeDelegate)
+    ''' <summary>Guards m_dictCommonVariableChange, which change notifications read on another thread.</summary>
+    Private ReadOnly m_objDictLock As New Object
     Public Delegate Sub CommonVariableChangeDelegate(ByVal intVariableNumber As Integer, ByVal dblCurrentValue As Double)
 
     Public Sub New(ByVal machConn As CMachineConnection)
@@ -71,7 +73,11 @@ Public Class CVariables
         Try
             ' A notification for a key that is not in the dictionary throws KeyNotFoundException.
             ' That exception is logged here and does not reach the remote caller.
-            m_ConnectionEngine.FireEventDelegate(m_dictCommonVariableChange(e), e.variableNumber, currentValue)
+            Dim delFunction As CommonVariableChangeDelegate
+            SyncLock m_objDictLock
+                    delFunction = m_dictCommonVariableChange(e)
+            End SyncLock
+            m_ConnectionEngine.FireEventDelegate(delFunction, e.variableNumber, currentValue)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
         End Try
@@ -89,9 +95,9 @@ Public Class CVariables
                 m_IVariables.GetCommonVariableValue(intVariableNumber)
                 m_CommonVariableChangeShim.RegisterEvent()
             End If
-            ' Prior to the call to CommonVariableEventRegistration CVariables did not add the key into the dictionary (m_dictCommonVariableChange) which
-            ' resulted in the Key not found exception when calling fireCommonVariableChange.
-            m_IVariables.CommonVariableEventRegistration(key, m_strClientId, enEventRegistrationEnum)
+            ' The dictionary (m_dictCommonVariableChange) is changed before the call to CommonVariableEventRegistration, so a change
+            ' notification sent right after the remote registration finds its key in fireCommonVariableChange.
+            SyncLock m_objDictLock
             Select Case enEventRegistrationEnum
                 Case Enumerations.EventRegistrationEnum.add
                     ' A second add for an equal key makes Dictionary.Add throw ArgumentException,
@@ -105,6 +111,16 @@ Public Class CVariables
                 Case Else
                     Throw New NotSupportedException("Invalid registration event arguments")
             End Select
+            End SyncLock
+            Try
+                m_IVariables.CommonVariableEventRegistration(key, m_strClientId, enEventRegistrationEnum)
+            Catch When enEventRegistrationEnum = Enumerations.EventRegistrationEnum.add
+                ' An add the controller refused leaves no entry, so it can be made again.
+                SyncLock m_objDictLock
+                    m_dictCommonVariableChange.Remove(key)
+                End SyncLock
+                Throw
+            End Try
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
             ' Every failure, including an unsupported registration value, reaches callers as

@@ -4,16 +4,11 @@ Public Class CViews
 
     Private m_ConnectionEngine As CConnectionEngine
     Private disposed As Boolean = False
-    ''' <summary>
-    ''' This field is shared by all CViews instances. Constructing any CViews replaces the proxy
-    ''' that every existing instance uses for ChangeScreen.
-    ''' </summary>
-    Private Shared m_IViews As Views.IViews
+    Private m_IViews As Views.IViews
     Private m_strClientId As String = Guid.NewGuid.ToString()
 
     Public Sub New(ByVal machConn As CMachineConnection)
         If (Not machConn.Connected) Then Throw New Exception("The connection object supplied has not been connected to a valid NC.")
-        ' If this is called more than once, the last call will determine which connection is being used.
         m_ConnectionEngine = machConn.validatedConnectionEngine
         m_IViews = m_ConnectionEngine.iViews
     End Sub

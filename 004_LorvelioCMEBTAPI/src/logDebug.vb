@@ -91,12 +91,12 @@ Friend Class logDebug
         logName = s_strLoggingName + " - Lorvelio.CMEBTAPI"
         location = CreateLocationName(className, methodName)
         msg = CreateMessage(message, location)
-        WriteEntry(logName, msg, Diagnostics.EventLogEntryType.Information)
+        WriteEntry(logName, msg, Type)
       Else
         logName = s_strLoggingName
         location = CreateLocationName(Nothing, Nothing)
         msg = CreateMessage(message, location)
-        WriteEntry(logName, msg, Diagnostics.EventLogEntryType.Information)
+        WriteEntry(logName, msg, Type)
       End If
     Catch
     End Try

@@ -1,7 +1,9 @@
 using System;
+using System.Collections.Generic;
 using System.ComponentModel.Composition.Hosting;
 using System.IO;
 using System.Reflection;
+using Qs_stat;
 using Statistics.Interface;
 using Statistics.Weldetro;
 using Xunit;
@@ -83,16 +85,34 @@ public class RemoteControlTests
         Assert.False(plugin.ClientConnet());
     }
 
-    [Fact]
-    public void FileDataIsSentWithCrLfAndAMissingFileAsOneZeroByte()
+    /// <summary>Stands for the server: keeps what each TransmitFileExt call is given.</summary>
+    public class TransmitRecorder : DispatchProxy
     {
-        var read = typeof(QsRemoteControl).GetMethod("GetFileContentsAsStream", BindingFlags.NonPublic | BindingFlags.Instance);
+        public readonly List<object[]> Transmitted = new();
+
+        protected override object Invoke(MethodInfo method, object[] args)
+        {
+            if (method.Name == "TransmitFileExt") Transmitted.Add(args);
+            return null;
+        }
+    }
+
+    [Fact]
+    public void AFileIsSentWithCrLfAndAMissingFileIsNotSent()
+    {
+        var plugin = new QsRemoteControl();
+        var server = DispatchProxy.Create<TQsstatRemoteControl, TransmitRecorder>();
+        typeof(QsRemoteControl).GetField("_qsStatServer", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(plugin, server);
+        typeof(QsRemoteControl).GetField("_qsHandle", BindingFlags.NonPublic | BindingFlags.Instance).SetValue(plugin, 1);
         string path = Path.GetTempFileName();
         try
         {
             File.WriteAllBytes(path, new byte[] { 65, 66, 67 });
-            Assert.Equal(new byte[] { 65, 66, 67, 13, 10 }, (byte[])read.Invoke(new QsRemoteControl(), new object[] { path }));
-            Assert.Equal(new byte[1], (byte[])read.Invoke(new QsRemoteControl(), new object[] { path + ".missing" }));
+            Assert.True(plugin.AddDataSet(path, true));
+            Assert.False(plugin.AddDataSet(path + ".missing"));
+            object[] sent = Assert.Single(((TransmitRecorder)(object)server).Transmitted);
+            Assert.Equal(new byte[] { 65, 66, 67, 13, 10 }, sent[1]);
+            Assert.Equal((byte)2, sent[2]);
         }
         finally
         {

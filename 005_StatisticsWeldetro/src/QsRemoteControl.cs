@@ -82,6 +82,10 @@ namespace Statistics.Weldetro
                 // it without appending. Both overloads use this same mapping.
                 byte appendType = (byte)(bAppend ? 2 : 0);
                 byte[] filecontent = GetFileContentsAsStream(filePath);
+                if (null == filecontent)
+                {
+                    return false;
+                }
 
                 _qsStatServer.TransmitFileExt(_qsHandle, filecontent, appendType, 0);
                 Console.WriteLine("TransmitFileExt - File: {0}, AppendType: {1}", filePath, appendType);
@@ -293,14 +297,14 @@ namespace Statistics.Weldetro
         }
 
         /// <summary>
-        /// Returns the file bytes followed by CR LF. A missing or unreadable file yields a one-byte
-        /// zero array rather than null or an exception, so callers still transmit something.
+        /// Returns the file bytes followed by CR LF. A missing or unreadable file yields null, so
+        /// that nothing is transmitted for it.
         /// </summary>
         private byte[] GetFileContentsAsStream(string filepath)
         {
             if (!System.IO.File.Exists(filepath))
             {
-                return new byte[1];
+                return null;
             }
 
             int dataFile = FileSystem.FreeFile();
@@ -325,7 +329,7 @@ namespace Statistics.Weldetro
             }
             catch
             {
-                return new byte[1];
+                return null;
             }
             finally
             {

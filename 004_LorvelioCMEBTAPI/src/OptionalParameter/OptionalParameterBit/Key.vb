@@ -17,10 +17,12 @@ Namespace OptionalParameter.OptionalParameterBit
         ''' <summary>
         ''' コンストラクタ
         ''' </summary>
+        ''' <param name="intBitIndex">BitIndex</param>
         ''' <param name="intBitNo">BitNo</param>
         ''' <remarks></remarks>
         <CLSCompliant(False)> _
-        Public Sub New(ByVal intBitNo As Integer)
+        Public Sub New(ByVal intBitIndex As Integer, ByVal intBitNo As Integer)
+            m_intBitIndex = intBitIndex
             m_intBitNo = intBitNo
         End Sub
 
