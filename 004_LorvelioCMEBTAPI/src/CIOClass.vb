@@ -18,6 +18,8 @@ Partial Public Class CIO
     ''' </summary>
     Private m_strClientId As String = Guid.NewGuid().ToString()
     Private disposed As Boolean = False
+    ''' <summary>Guards the m_dict dictionaries, which change notifications read on another thread.</summary>
+    Private ReadOnly m_objDictLock As New Object
 #Region "Shims"
     Private m_shimInputBitIOChange As InputBitIOChange.Shim
     ''' <summary>
@@ -50,8 +52,11 @@ Partial Public Class CIO
         Try
             ' The lookup throws KeyNotFoundException when the key was removed after the change
             ' was raised but before this lookup ran.
-            s_connectionEngine.FireEventDelegate(
-                m_dictInputBitIOChange(e), e.AddressIndex, e.Bits, enCurrentValue)
+            Dim delFunction As InputBitIOChangeDelegate
+            SyncLock m_objDictLock
+                delFunction = m_dictInputBitIOChange(e)
+            End SyncLock
+            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, e.Bits, enCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -67,8 +72,11 @@ Partial Public Class CIO
     ''' </summary>
     Private Sub FireOutputBitIOChange(ByVal e As OutputBitIOChange.Key, ByVal enCurrentValue As OnOffStateEnum)
         Try
-            s_connectionEngine.FireEventDelegate(
-                m_dictOutputBitIOChange(e), e.AddressIndex, e.Bits, enCurrentValue)
+            Dim delFunction As OutputBitIOChangeDelegate
+            SyncLock m_objDictLock
+                delFunction = m_dictOutputBitIOChange(e)
+            End SyncLock
+            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, e.Bits, enCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -83,8 +91,11 @@ Partial Public Class CIO
     ''' </summary>
     Private Sub FireInputWordIOChange(ByVal e As InputWordIOChange.Key, ByVal intCurrentValue As Int32)
         Try
-            s_connectionEngine.FireEventDelegate(
-                m_dictInputWordIOChange(e), e.AddressIndex, intCurrentValue)
+            Dim delFunction As InputWordIOChangeDelegate
+            SyncLock m_objDictLock
+                delFunction = m_dictInputWordIOChange(e)
+            End SyncLock
+            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, intCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -95,8 +106,11 @@ Partial Public Class CIO
 
     Private Sub FireOutputWordIOChange(ByVal e As OutputWordIOChange.Key, ByVal intCurrentValue As Int32)
         Try
-            s_connectionEngine.FireEventDelegate(
-                m_dictOutputWordIOChange(e), e.AddressIndex, intCurrentValue)
+            Dim delFunction As OutputWordIOChangeDelegate
+            SyncLock m_objDictLock
+                delFunction = m_dictOutputWordIOChange(e)
+            End SyncLock
+            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, intCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -110,8 +124,11 @@ Partial Public Class CIO
     ''' </summary>
     Private Sub FireInputLongWordIOChange(ByVal e As InputLongWordIOChange.Key, ByVal intCurrentValue As Int32)
         Try
-            s_connectionEngine.FireEventDelegate(
-                m_dictInputLongWordIOChange(e), e.AddressIndex, intCurrentValue)
+            Dim delFunction As InputLongWordIOChangeDelegate
+            SyncLock m_objDictLock
+                delFunction = m_dictInputLongWordIOChange(e)
+            End SyncLock
+            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, intCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -122,8 +139,11 @@ Partial Public Class CIO
 
     Private Sub FireOutputLongWordIOChange(ByVal e As OutputLongWordIOChange.Key, ByVal intCurrentValue As Int32)
         Try
-            s_connectionEngine.FireEventDelegate(
-                m_dictOutputLongWordIOChange(e), e.AddressIndex, intCurrentValue)
+            Dim delFunction As OutputLongWordIOChangeDelegate
+            SyncLock m_objDictLock
+                delFunction = m_dictOutputLongWordIOChange(e)
+            End SyncLock
+            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, intCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -229,23 +249,33 @@ Partial Public Class CIO
                 m_iIO.GetBitIO(IOTypeEnum.Input, intAddressIndex, enBits)
                 m_shimInputBitIOChange.RegisterEvent()
             End If
-            ' The remote call comes before the local dictionary change. If it throws, the
-            ' dictionary keeps its previous contents.
-            m_iIO.InputBitIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Select Case enEventRegistrationEnum
-                Case EventRegistrationEnum.add
-                    ' A key equal to one already present makes Dictionary.Add throw. That
-                    ' reaches the caller as CRegistrationException, after the remote
-                    ' registration has already run.
-                    m_dictInputBitIOChange.Add(objEventRegister, delSub)
-                Case EventRegistrationEnum.remove
-                    ' Removing a key that is not present returns False and does not throw.
+            ' The local dictionary changes before the remote call, so a change reported at once
+            ' finds its key. An add that the remote call refuses is taken back.
+            SyncLock m_objDictLock
+                Select Case enEventRegistrationEnum
+                    Case EventRegistrationEnum.add
+                        ' A key equal to one already present makes Dictionary.Add throw. That
+                        ' reaches the caller as CRegistrationException, before the remote
+                        ' registration is made.
+                        m_dictInputBitIOChange.Add(objEventRegister, delSub)
+                    Case EventRegistrationEnum.remove
+                        ' Removing a key that is not present returns False and does not throw.
+                        m_dictInputBitIOChange.Remove(objEventRegister)
+                    Case EventRegistrationEnum.removeAll
+                        ' removeAll drops every input-bit delegate of this instance, whatever
+                        ' address and bits were passed.
+                        m_dictInputBitIOChange.Clear()
+                End Select
+            End SyncLock
+            Try
+                m_iIO.InputBitIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
+            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+                ' An add the controller refused leaves no entry, so it can be made again.
+                SyncLock m_objDictLock
                     m_dictInputBitIOChange.Remove(objEventRegister)
-                Case EventRegistrationEnum.removeAll
-                    ' removeAll drops every input-bit delegate of this instance, whatever
-                    ' address and bits were passed.
-                    m_dictInputBitIOChange.Clear()
-            End Select
+                End SyncLock
+                Throw
+            End Try
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)
@@ -260,8 +290,8 @@ Partial Public Class CIO
                                            ByVal enCurrentValue As OnOffStateEnum)
 
     ''' <summary>
-    ''' Same order as InputBitIOChangeRegistration: read check, shim, remote call, then the
-    ''' local dictionary.
+    ''' Same order as InputBitIOChangeRegistration: read check, shim, local dictionary, then
+    ''' the remote call.
     ''' </summary>
     Public Sub OutputBitIOChangeRegistration(ByVal delSub As OutputBitIOChangeDelegate,
                                              ByVal intAddressIndex As Int32,
@@ -275,15 +305,25 @@ Partial Public Class CIO
                 m_iIO.GetBitIO(IOTypeEnum.Output, intAddressIndex, enBits)
                 m_shimOutputBitIOChange.RegisterEvent()
             End If
-            m_iIO.OutputBitIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Select Case enEventRegistrationEnum
-                Case EventRegistrationEnum.add
-                    m_dictOutputBitIOChange.Add(objEventRegister, delSub)
-                Case EventRegistrationEnum.remove
+            SyncLock m_objDictLock
+                Select Case enEventRegistrationEnum
+                    Case EventRegistrationEnum.add
+                        m_dictOutputBitIOChange.Add(objEventRegister, delSub)
+                    Case EventRegistrationEnum.remove
+                        m_dictOutputBitIOChange.Remove(objEventRegister)
+                    Case EventRegistrationEnum.removeAll
+                        m_dictOutputBitIOChange.Clear()
+                End Select
+            End SyncLock
+            Try
+                m_iIO.OutputBitIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
+            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+                ' An add the controller refused leaves no entry, so it can be made again.
+                SyncLock m_objDictLock
                     m_dictOutputBitIOChange.Remove(objEventRegister)
-                Case EventRegistrationEnum.removeAll
-                    m_dictOutputBitIOChange.Clear()
-            End Select
+                End SyncLock
+                Throw
+            End Try
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)
@@ -310,15 +350,25 @@ Partial Public Class CIO
                 m_iIO.GetWordIO(IOTypeEnum.Input, intAddressIndex)
                 m_shimInputWordIOChange.RegisterEvent()
             End If
-            m_iIO.InputWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Select Case enEventRegistrationEnum
-                Case EventRegistrationEnum.add
-                    m_dictInputWordIOChange.Add(objEventRegister, delSub)
-                Case EventRegistrationEnum.remove
+            SyncLock m_objDictLock
+                Select Case enEventRegistrationEnum
+                    Case EventRegistrationEnum.add
+                        m_dictInputWordIOChange.Add(objEventRegister, delSub)
+                    Case EventRegistrationEnum.remove
+                        m_dictInputWordIOChange.Remove(objEventRegister)
+                    Case EventRegistrationEnum.removeAll
+                        m_dictInputWordIOChange.Clear()
+                End Select
+            End SyncLock
+            Try
+                m_iIO.InputWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
+            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+                ' An add the controller refused leaves no entry, so it can be made again.
+                SyncLock m_objDictLock
                     m_dictInputWordIOChange.Remove(objEventRegister)
-                Case EventRegistrationEnum.removeAll
-                    m_dictInputWordIOChange.Clear()
-            End Select
+                End SyncLock
+                Throw
+            End Try
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)
@@ -345,15 +395,25 @@ Partial Public Class CIO
                 m_iIO.GetWordIO(IOTypeEnum.Output, intAddressIndex)
                 m_shimOutputWordIOChange.RegisterEvent()
             End If
-            m_iIO.OutputWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Select Case enEventRegistrationEnum
-                Case EventRegistrationEnum.add
-                    m_dictOutputWordIOChange.Add(objEventRegister, delSub)
-                Case EventRegistrationEnum.remove
+            SyncLock m_objDictLock
+                Select Case enEventRegistrationEnum
+                    Case EventRegistrationEnum.add
+                        m_dictOutputWordIOChange.Add(objEventRegister, delSub)
+                    Case EventRegistrationEnum.remove
+                        m_dictOutputWordIOChange.Remove(objEventRegister)
+                    Case EventRegistrationEnum.removeAll
+                        m_dictOutputWordIOChange.Clear()
+                End Select
+            End SyncLock
+            Try
+                m_iIO.OutputWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
+            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+                ' An add the controller refused leaves no entry, so it can be made again.
+                SyncLock m_objDictLock
                     m_dictOutputWordIOChange.Remove(objEventRegister)
-                Case EventRegistrationEnum.removeAll
-                    m_dictOutputWordIOChange.Clear()
-            End Select
+                End SyncLock
+                Throw
+            End Try
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)
@@ -380,15 +440,25 @@ Partial Public Class CIO
                 m_iIO.GetLongWordIO(IOTypeEnum.Input, intAddressIndex)
                 m_shimInputLongWordIOChange.RegisterEvent()
             End If
-            m_iIO.InputLongWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Select Case enEventRegistrationEnum
-                Case EventRegistrationEnum.add
-                    m_dictInputLongWordIOChange.Add(objEventRegister, delSub)
-                Case EventRegistrationEnum.remove
+            SyncLock m_objDictLock
+                Select Case enEventRegistrationEnum
+                    Case EventRegistrationEnum.add
+                        m_dictInputLongWordIOChange.Add(objEventRegister, delSub)
+                    Case EventRegistrationEnum.remove
+                        m_dictInputLongWordIOChange.Remove(objEventRegister)
+                    Case EventRegistrationEnum.removeAll
+                        m_dictInputLongWordIOChange.Clear()
+                End Select
+            End SyncLock
+            Try
+                m_iIO.InputLongWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
+            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+                ' An add the controller refused leaves no entry, so it can be made again.
+                SyncLock m_objDictLock
                     m_dictInputLongWordIOChange.Remove(objEventRegister)
-                Case EventRegistrationEnum.removeAll
-                    m_dictInputLongWordIOChange.Clear()
-            End Select
+                End SyncLock
+                Throw
+            End Try
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)
@@ -415,15 +485,25 @@ Partial Public Class CIO
                 m_iIO.GetLongWordIO(IOTypeEnum.Output, intAddressIndex)
                 m_shimOutputLongWordIOChange.RegisterEvent()
             End If
-            m_iIO.OutputLongWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Select Case enEventRegistrationEnum
-                Case EventRegistrationEnum.add
-                    m_dictOutputLongWordIOChange.Add(objEventRegister, delSub)
-                Case EventRegistrationEnum.remove
+            SyncLock m_objDictLock
+                Select Case enEventRegistrationEnum
+                    Case EventRegistrationEnum.add
+                        m_dictOutputLongWordIOChange.Add(objEventRegister, delSub)
+                    Case EventRegistrationEnum.remove
+                        m_dictOutputLongWordIOChange.Remove(objEventRegister)
+                    Case EventRegistrationEnum.removeAll
+                        m_dictOutputLongWordIOChange.Clear()
+                End Select
+            End SyncLock
+            Try
+                m_iIO.OutputLongWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
+            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+                ' An add the controller refused leaves no entry, so it can be made again.
+                SyncLock m_objDictLock
                     m_dictOutputLongWordIOChange.Remove(objEventRegister)
-                Case EventRegistrationEnum.removeAll
-                    m_dictOutputLongWordIOChange.Clear()
-            End Select
+                End SyncLock
+                Throw
+            End Try
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)

@@ -58,6 +58,8 @@ Public Class CMachine
     End Sub
 
     Private m_disposed As Boolean = False
+    ''' <summary>Guards the m_dict dictionaries, which change notifications read on another thread.</summary>
+    Private ReadOnly m_objDictLock As New Object
 
     Public Sub Dispose() Implements IDisposable.Dispose
         Dispose(True)
@@ -175,7 +177,11 @@ Public Class CMachine
     ''' </summary>
     Private Sub fireCurrentAlarmChange(ByVal e As Machine.CurrentAlarm.Key, currentValue As CCurrentAlarm)
         Try
-            m_ConnectionEngine.FireEventDelegate(m_dictCurrentAlarmChange(e), currentValue)
+            Dim delFunction As CurrentAlarmChangeDelegate
+            SyncLock m_objDictLock
+                delFunction = m_dictCurrentAlarmChange(e)
+            End SyncLock
+            m_ConnectionEngine.FireEventDelegate(delFunction, currentValue)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
         End Try
@@ -195,25 +201,35 @@ Public Class CMachine
                 m_IMachine.GetCurrentAlarm()
                 m_CurrentAlarmChangeShim.RegisterEvent()
             End If
-            m_IMachine.CurrentAlarmChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
             'We need to add a reference to the delegate
-            Select Case enEventRegistrationEnum
-                Case Enumerations.EventRegistrationEnum.add
-                    ' Adding the same key twice throws here after the server call has already run.
-                    ' Like every failure in this method, it reaches the caller as
-                    ' CRegistrationException.
-                    m_dictCurrentAlarmChange.Add(key, delFunction)
-                Case Enumerations.EventRegistrationEnum.remove
-                    ' Removing a key that is not present does nothing on the client side.
+            SyncLock m_objDictLock
+                Select Case enEventRegistrationEnum
+                    Case Enumerations.EventRegistrationEnum.add
+                        ' Adding the same key twice throws here, before the server call is made.
+                        ' Like every failure in this method, it reaches the caller as
+                        ' CRegistrationException.
+                        m_dictCurrentAlarmChange.Add(key, delFunction)
+                    Case Enumerations.EventRegistrationEnum.remove
+                        ' Removing a key that is not present does nothing on the client side.
+                        m_dictCurrentAlarmChange.Remove(key)
+                    Case Enumerations.EventRegistrationEnum.removeAll
+                        ' Replaced rather than cleared, so every earlier delegate for this event kind
+                        ' is dropped.
+                        m_dictCurrentAlarmChange = New Dictionary(Of CurrentAlarm.Key, CurrentAlarmChangeDelegate)
+                    Case Else
+                        ' Reached before the server call, so the unsupported value is never sent.
+                        Throw New NotSupportedException("Invalid registration event arguments")
+                End Select
+            End SyncLock
+            Try
+                m_IMachine.CurrentAlarmChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
+            Catch When enEventRegistrationEnum = Enumerations.EventRegistrationEnum.add
+                ' An add the controller refused leaves no entry, so it can be made again.
+                SyncLock m_objDictLock
                     m_dictCurrentAlarmChange.Remove(key)
-                Case Enumerations.EventRegistrationEnum.removeAll
-                    ' Replaced rather than cleared, so every earlier delegate for this event kind
-                    ' is dropped.
-                    m_dictCurrentAlarmChange = New Dictionary(Of CurrentAlarm.Key, CurrentAlarmChangeDelegate)
-                Case Else
-                    ' Reached only after the server call has been made with the unsupported value.
-                    Throw New NotSupportedException("Invalid registration event arguments")
-            End Select
+                End SyncLock
+                Throw
+            End Try
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
             Throw New CRegistrationException(ex.Message, ex)
@@ -222,7 +238,11 @@ Public Class CMachine
 
     Private Sub fireExecutionModeChange(ByVal e As Machine.ExecutionMode.Key, currentValue As Enumerations.ExecutionModeEnum)
         Try
-            m_ConnectionEngine.FireEventDelegate(m_dictExecutionModeChange(e), currentValue)
+            Dim delFunction As ExecutionModeChangeDelegate
+            SyncLock m_objDictLock
+                delFunction = m_dictExecutionModeChange(e)
+            End SyncLock
+            m_ConnectionEngine.FireEventDelegate(delFunction, currentValue)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
         End Try
@@ -239,18 +259,28 @@ Public Class CMachine
                 m_IMachine.GetExecutionMode()
                 m_ExecutionModeChangeShim.RegisterEvent()
             End If
-            m_IMachine.ExecutionModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
             'We need to add a reference to the delegate
-            Select Case enEventRegistrationEnum
-                Case Enumerations.EventRegistrationEnum.add
-                    m_dictExecutionModeChange.Add(key, delFunction)
-                Case Enumerations.EventRegistrationEnum.remove
+            SyncLock m_objDictLock
+                Select Case enEventRegistrationEnum
+                    Case Enumerations.EventRegistrationEnum.add
+                        m_dictExecutionModeChange.Add(key, delFunction)
+                    Case Enumerations.EventRegistrationEnum.remove
+                        m_dictExecutionModeChange.Remove(key)
+                    Case Enumerations.EventRegistrationEnum.removeAll
+                        m_dictExecutionModeChange = New Dictionary(Of ExecutionMode.Key, ExecutionModeChangeDelegate)
+                    Case Else
+                        Throw New NotSupportedException("Invalid registration event arguments")
+                End Select
+            End SyncLock
+            Try
+                m_IMachine.ExecutionModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
+            Catch When enEventRegistrationEnum = Enumerations.EventRegistrationEnum.add
+                ' An add the controller refused leaves no entry, so it can be made again.
+                SyncLock m_objDictLock
                     m_dictExecutionModeChange.Remove(key)
-                Case Enumerations.EventRegistrationEnum.removeAll
-                    m_dictExecutionModeChange = New Dictionary(Of ExecutionMode.Key, ExecutionModeChangeDelegate)
-                Case Else
-                    Throw New NotSupportedException("Invalid registration event arguments")
-            End Select
+                End SyncLock
+                Throw
+            End Try
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
             Throw New CRegistrationException(ex.Message, ex)
@@ -259,7 +289,11 @@ Public Class CMachine
 
     Private Sub firePanelModeChange(ByVal e As Machine.PanelMode.Key, currentValue As Enumerations.PanelModeEnum)
         Try
-            m_ConnectionEngine.FireEventDelegate(m_dictPanelModeChange(e), currentValue)
+            Dim delFunction As PanelModeChangeDelegate
+            SyncLock m_objDictLock
+                delFunction = m_dictPanelModeChange(e)
+            End SyncLock
+            m_ConnectionEngine.FireEventDelegate(delFunction, currentValue)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
         End Try
@@ -276,18 +310,28 @@ Public Class CMachine
                 m_IMachine.GetPanelMode()
                 m_PanelModeChangeShim.RegisterEvent()
             End If
-            m_IMachine.PanelModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
             'We need to add a reference to the delegate
-            Select Case enEventRegistrationEnum
-                Case Enumerations.EventRegistrationEnum.add
-                    m_dictPanelModeChange.Add(key, delFunction)
-                Case Enumerations.EventRegistrationEnum.remove
+            SyncLock m_objDictLock
+                Select Case enEventRegistrationEnum
+                    Case Enumerations.EventRegistrationEnum.add
+                        m_dictPanelModeChange.Add(key, delFunction)
+                    Case Enumerations.EventRegistrationEnum.remove
+                        m_dictPanelModeChange.Remove(key)
+                    Case Enumerations.EventRegistrationEnum.removeAll
+                        m_dictPanelModeChange = New Dictionary(Of PanelMode.Key, PanelModeChangeDelegate)
+                    Case Else
+                        Throw New NotSupportedException("Invalid registration event arguments")
+                End Select
+            End SyncLock
+            Try
+                m_IMachine.PanelModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
+            Catch When enEventRegistrationEnum = Enumerations.EventRegistrationEnum.add
+                ' An add the controller refused leaves no entry, so it can be made again.
+                SyncLock m_objDictLock
                     m_dictPanelModeChange.Remove(key)
-                Case Enumerations.EventRegistrationEnum.removeAll
-                    m_dictPanelModeChange = New Dictionary(Of PanelMode.Key, PanelModeChangeDelegate)
-                Case Else
-                    Throw New NotSupportedException("Invalid registration event arguments")
-            End Select
+                End SyncLock
+                Throw
+            End Try
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
             Throw New CRegistrationException(ex.Message, ex)
@@ -296,7 +340,11 @@ Public Class CMachine
 
     Private Sub fireOperationModeChange(ByVal e As Machine.OperationMode.Key, currentValue As Enumerations.OperationModeEnum)
         Try
-            m_ConnectionEngine.FireEventDelegate(m_dictOperationModeChange(e), currentValue)
+            Dim delFunction As OperationModeChangeDelegate
+            SyncLock m_objDictLock
+                delFunction = m_dictOperationModeChange(e)
+            End SyncLock
+            m_ConnectionEngine.FireEventDelegate(delFunction, currentValue)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
         End Try
@@ -313,18 +361,28 @@ Public Class CMachine
                 m_IMachine.GetOperationMode()
                 m_OperationModeChangeShim.RegisterEvent()
             End If
-            m_IMachine.OperationModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
             'We need to add a reference to the delegate
-            Select Case enEventRegistrationEnum
-                Case Enumerations.EventRegistrationEnum.add
-                    m_dictOperationModeChange.Add(key, delFunction)
-                Case Enumerations.EventRegistrationEnum.remove
+            SyncLock m_objDictLock
+                Select Case enEventRegistrationEnum
+                    Case Enumerations.EventRegistrationEnum.add
+                        m_dictOperationModeChange.Add(key, delFunction)
+                    Case Enumerations.EventRegistrationEnum.remove
+                        m_dictOperationModeChange.Remove(key)
+                    Case Enumerations.EventRegistrationEnum.removeAll
+                        m_dictOperationModeChange = New Dictionary(Of OperationMode.Key, OperationModeChangeDelegate)
+                    Case Else
+                        Throw New NotSupportedException("Invalid registration event arguments")
+                End Select
+            End SyncLock
+            Try
+                m_IMachine.OperationModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
+            Catch When enEventRegistrationEnum = Enumerations.EventRegistrationEnum.add
+                ' An add the controller refused leaves no entry, so it can be made again.
+                SyncLock m_objDictLock
                     m_dictOperationModeChange.Remove(key)
-                Case Enumerations.EventRegistrationEnum.removeAll
-                    m_dictOperationModeChange = New Dictionary(Of OperationMode.Key, OperationModeChangeDelegate)
-                Case Else
-                    Throw New NotSupportedException("Invalid registration event arguments")
-            End Select
+                End SyncLock
+                Throw
+            End Try
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
             Throw New CRegistrationException(ex.Message, ex)

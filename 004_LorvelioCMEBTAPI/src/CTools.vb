@@ -19,6 +19,8 @@ Public Class CTools
    ''' </summary>
    Private m_ConnectionEngine As CConnectionEngine
    Private disposed As Boolean = False
+   ''' <summary>Guards the m_dict dictionaries, which change notifications read on another thread.</summary>
+   Private ReadOnly m_objDictLock As New Object
 
 
    Private m_ITools As ITools
@@ -328,7 +330,11 @@ Public Class CTools
    ''' </summary>
    Private Sub fireToolLifeChange(e As ToolLifeChange.Key, currentValue As Integer)
      Try
-       m_ConnectionEngine.FireEventDelegate(m_dictToolLifeChange(e), e.ToolNo, currentValue)
+       Dim delFunction As ToolLifeChangeDelegate
+       SyncLock m_objDictLock
+         delFunction = m_dictToolLifeChange(e)
+       End SyncLock
+       m_ConnectionEngine.FireEventDelegate(delFunction, e.ToolNo, currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -341,8 +347,8 @@ Public Class CTools
 
    ''' <summary>
    ''' Adds, removes or clears the delegate for one tool number. There is one delegate per key, so
-   ''' a second add for the same tool throws from Dictionary.Add. That happens after the remote
-   ''' registration call has already run, and the caller receives CRegistrationException. Every
+   ''' a second add for the same tool throws from Dictionary.Add. That happens before the remote
+   ''' registration call is made, and the caller receives CRegistrationException. Every
    ''' failure, including an unknown registration value, is logged and rethrown as
    ''' CRegistrationException with the original exception as inner exception.
    ''' </summary>
@@ -359,25 +365,34 @@ Public Class CTools
          m_ToolLifeChangeShim.RegisterEvent()
        End If
 
-       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-       m_ITools.ToolLifeChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       SyncLock m_objDictLock
+         Select Case enEventRegistrationEnum
+           Case EventRegistrationEnum.add
+             m_dictToolLifeChange.Add(objKey, delFunction)
+           Case EventRegistrationEnum.remove
+             ' Removing a key that was never added changes nothing locally, because
+             ' Dictionary.Remove returns False.
+             m_dictToolLifeChange.Remove(objKey)
+           Case EventRegistrationEnum.removeAll
+             ' removeAll drops every delegate of this kind, whatever intToolNo and delFunction were
+             ' passed.
+             m_dictToolLifeChange = New Dictionary(Of ToolLifeChange.Key, ToolLifeChangeDelegate)
 
-       Select Case enEventRegistrationEnum
-         Case EventRegistrationEnum.add
-           m_dictToolLifeChange.Add(objKey, delFunction)
-         Case EventRegistrationEnum.remove
-           ' Removing a key that was never added changes nothing locally, because
-           ' Dictionary.Remove returns False.
+           Case Else
+             'throw exception
+             Throw New NotSupportedException("Invalid registration event arguments")
+         End Select
+       End SyncLock
+       Try
+         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+         m_ITools.ToolLifeChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+         ' An add the controller refused leaves no entry, so it can be made again.
+         SyncLock m_objDictLock
            m_dictToolLifeChange.Remove(objKey)
-         Case EventRegistrationEnum.removeAll
-           ' removeAll drops every delegate of this kind, whatever intToolNo and delFunction were
-           ' passed.
-           m_dictToolLifeChange = New Dictionary(Of ToolLifeChange.Key, ToolLifeChangeDelegate)
-
-         Case Else
-           'throw exception
-           Throw New NotSupportedException("Invalid registration event arguments")
-       End Select
+         End SyncLock
+         Throw
+       End Try
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -398,7 +413,11 @@ Public Class CTools
    ''' </summary>
    Private Sub fireToolLifeRemainingChange(e As ToolLifeRemainingChange.Key, currentValue As Integer)
      Try
-       m_ConnectionEngine.FireEventDelegate(m_dictToolLifeRemainingChange(e), e.ToolNo, currentValue)
+       Dim delFunction As ToolLifeRemainingChangeDelegate
+       SyncLock m_objDictLock
+         delFunction = m_dictToolLifeRemainingChange(e)
+       End SyncLock
+       m_ConnectionEngine.FireEventDelegate(delFunction, e.ToolNo, currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -424,21 +443,30 @@ Public Class CTools
          m_ToolLifeRemainingChangeShim.RegisterEvent()
        End If
 
-       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-       m_ITools.ToolLifeRemainingChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       SyncLock m_objDictLock
+         Select Case enEventRegistrationEnum
+           Case EventRegistrationEnum.add
+             m_dictToolLifeRemainingChange.Add(objKey, delFunction)
+           Case EventRegistrationEnum.remove
+             m_dictToolLifeRemainingChange.Remove(objKey)
+           Case EventRegistrationEnum.removeAll
+             m_dictToolLifeRemainingChange = New Dictionary(Of ToolLifeRemainingChange.Key, ToolLifeRemainingChangeDelegate)
 
-       Select Case enEventRegistrationEnum
-         Case EventRegistrationEnum.add
-           m_dictToolLifeRemainingChange.Add(objKey, delFunction)
-         Case EventRegistrationEnum.remove
+           Case Else
+             'throw exception
+             Throw New NotSupportedException("Invalid registration event arguments")
+         End Select
+       End SyncLock
+       Try
+         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+         m_ITools.ToolLifeRemainingChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+         ' An add the controller refused leaves no entry, so it can be made again.
+         SyncLock m_objDictLock
            m_dictToolLifeRemainingChange.Remove(objKey)
-         Case EventRegistrationEnum.removeAll
-           m_dictToolLifeRemainingChange = New Dictionary(Of ToolLifeRemainingChange.Key, ToolLifeRemainingChangeDelegate)
-
-         Case Else
-           'throw exception
-           Throw New NotSupportedException("Invalid registration event arguments")
-       End Select
+         End SyncLock
+         Throw
+       End Try
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -459,7 +487,11 @@ Public Class CTools
    ''' </summary>
    Private Sub fireToolLifeStatusChange(e As ToolLifeStatusChange.Key, currentValue As ToolLifeStatusEnum)
      Try
-       m_ConnectionEngine.FireEventDelegate(m_dictToolLifeStatusChange(e), e.ToolNo, currentValue)
+       Dim delFunction As ToolLifeStatusChangeDelegate
+       SyncLock m_objDictLock
+         delFunction = m_dictToolLifeStatusChange(e)
+       End SyncLock
+       m_ConnectionEngine.FireEventDelegate(delFunction, e.ToolNo, currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -485,21 +517,30 @@ Public Class CTools
          m_ToolLifeStatusChangeShim.RegisterEvent()
        End If
 
-       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-       m_ITools.ToolLifeStatusChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       SyncLock m_objDictLock
+         Select Case enEventRegistrationEnum
+           Case EventRegistrationEnum.add
+             m_dictToolLifeStatusChange.Add(objKey, delFunction)
+           Case EventRegistrationEnum.remove
+             m_dictToolLifeStatusChange.Remove(objKey)
+           Case EventRegistrationEnum.removeAll
+             m_dictToolLifeStatusChange = New Dictionary(Of ToolLifeStatusChange.Key, ToolLifeStatusChangeDelegate)
 
-       Select Case enEventRegistrationEnum
-         Case EventRegistrationEnum.add
-           m_dictToolLifeStatusChange.Add(objKey, delFunction)
-         Case EventRegistrationEnum.remove
+           Case Else
+             'throw exception
+             Throw New NotSupportedException("Invalid registration event arguments")
+         End Select
+       End SyncLock
+       Try
+         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+         m_ITools.ToolLifeStatusChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+         ' An add the controller refused leaves no entry, so it can be made again.
+         SyncLock m_objDictLock
            m_dictToolLifeStatusChange.Remove(objKey)
-         Case EventRegistrationEnum.removeAll
-           m_dictToolLifeStatusChange = New Dictionary(Of ToolLifeStatusChange.Key, ToolLifeStatusChangeDelegate)
-
-         Case Else
-           'throw exception
-           Throw New NotSupportedException("Invalid registration event arguments")
-       End Select
+         End SyncLock
+         Throw
+       End Try
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -520,7 +561,11 @@ Public Class CTools
    ''' </summary>
    Private Sub fireToolLengthOffsetChange(e As ToolLengthOffsetChange.Key, currentValue As Double)
      Try
-       m_ConnectionEngine.FireEventDelegate(m_dictToolLengthOffsetChange(e), e.ToolOffsetNo, currentValue)
+       Dim delFunction As ToolLengthOffsetChangeDelegate
+       SyncLock m_objDictLock
+         delFunction = m_dictToolLengthOffsetChange(e)
+       End SyncLock
+       m_ConnectionEngine.FireEventDelegate(delFunction, e.ToolOffsetNo, currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -544,21 +589,30 @@ Public Class CTools
          m_ToolLengthOffsetChangeShim.RegisterEvent()
        End If
 
-       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-       m_ITools.ToolLengthOffsetChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       SyncLock m_objDictLock
+         Select Case enEventRegistrationEnum
+           Case EventRegistrationEnum.add
+             m_dictToolLengthOffsetChange.Add(objKey, delFunction)
+           Case EventRegistrationEnum.remove
+             m_dictToolLengthOffsetChange.Remove(objKey)
+           Case EventRegistrationEnum.removeAll
+             m_dictToolLengthOffsetChange = New Dictionary(Of ToolLengthOffsetChange.Key, ToolLengthOffsetChangeDelegate)
 
-       Select Case enEventRegistrationEnum
-         Case EventRegistrationEnum.add
-           m_dictToolLengthOffsetChange.Add(objKey, delFunction)
-         Case EventRegistrationEnum.remove
+           Case Else
+             'throw exception
+             Throw New NotSupportedException("Invalid registration event arguments")
+         End Select
+       End SyncLock
+       Try
+         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+         m_ITools.ToolLengthOffsetChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+         ' An add the controller refused leaves no entry, so it can be made again.
+         SyncLock m_objDictLock
            m_dictToolLengthOffsetChange.Remove(objKey)
-         Case EventRegistrationEnum.removeAll
-           m_dictToolLengthOffsetChange = New Dictionary(Of ToolLengthOffsetChange.Key, ToolLengthOffsetChangeDelegate)
-
-         Case Else
-           'throw exception
-           Throw New NotSupportedException("Invalid registration event arguments")
-       End Select
+         End SyncLock
+         Throw
+       End Try
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -579,7 +633,11 @@ Public Class CTools
    ''' </summary>
    Private Sub fireCutterRadiusCompensationOffsetChange(e As CutterRadiusCompensationOffsetChange.Key, currentValue As Double)
      Try
-       m_ConnectionEngine.FireEventDelegate(m_dictCutterRadiusCompensationOffsetChange(e), e.ToolOffsetNo, currentValue)
+       Dim delFunction As CutterRadiusCompensationOffsetChangeDelegate
+       SyncLock m_objDictLock
+         delFunction = m_dictCutterRadiusCompensationOffsetChange(e)
+       End SyncLock
+       m_ConnectionEngine.FireEventDelegate(delFunction, e.ToolOffsetNo, currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -602,21 +660,30 @@ Public Class CTools
          m_CutterRadiusCompensationOffsetChangeShim.RegisterEvent()
        End If
 
-       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-       m_ITools.CutterRadiusCompensationOffsetChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       SyncLock m_objDictLock
+         Select Case enEventRegistrationEnum
+           Case EventRegistrationEnum.add
+             m_dictCutterRadiusCompensationOffsetChange.Add(objKey, delFunction)
+           Case EventRegistrationEnum.remove
+             m_dictCutterRadiusCompensationOffsetChange.Remove(objKey)
+           Case EventRegistrationEnum.removeAll
+             m_dictCutterRadiusCompensationOffsetChange = New Dictionary(Of CutterRadiusCompensationOffsetChange.Key, CutterRadiusCompensationOffsetChangeDelegate)
 
-       Select Case enEventRegistrationEnum
-         Case EventRegistrationEnum.add
-           m_dictCutterRadiusCompensationOffsetChange.Add(objKey, delFunction)
-         Case EventRegistrationEnum.remove
+           Case Else
+             'throw exception
+             Throw New NotSupportedException("Invalid registration event arguments")
+         End Select
+       End SyncLock
+       Try
+         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+         m_ITools.CutterRadiusCompensationOffsetChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+         ' An add the controller refused leaves no entry, so it can be made again.
+         SyncLock m_objDictLock
            m_dictCutterRadiusCompensationOffsetChange.Remove(objKey)
-         Case EventRegistrationEnum.removeAll
-           m_dictCutterRadiusCompensationOffsetChange = New Dictionary(Of CutterRadiusCompensationOffsetChange.Key, CutterRadiusCompensationOffsetChangeDelegate)
-
-         Case Else
-           'throw exception
-           Throw New NotSupportedException("Invalid registration event arguments")
-       End Select
+         End SyncLock
+         Throw
+       End Try
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -637,7 +704,11 @@ Public Class CTools
    ''' </summary>
    Private Sub fireCurrentCutterRadiusCompensationOffsetNumberChange(e As CurrentCutterRadiusCompensationOffsetNumberChange.Key, intCurrentValue As Integer)
      Try
-       m_ConnectionEngine.FireEventDelegate(m_dictCurrentCutterRadiusCompensationOffsetNumberChange(e), intCurrentValue)
+       Dim delFunction As CurrentCutterRadiusCompensationOffsetNumberChangeDelegate
+       SyncLock m_objDictLock
+         delFunction = m_dictCurrentCutterRadiusCompensationOffsetNumberChange(e)
+       End SyncLock
+       m_ConnectionEngine.FireEventDelegate(delFunction, intCurrentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -662,21 +733,30 @@ Public Class CTools
          m_CurrentCutterRadiusCompensationOffsetNumberChangeShim.RegisterEvent()
        End If
 
-       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-       m_ITools.CurrentCutterRadiusCompensationOffsetNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       SyncLock m_objDictLock
+         Select Case enEventRegistrationEnum
+           Case EventRegistrationEnum.add
+             m_dictCurrentCutterRadiusCompensationOffsetNumberChange.Add(objKey, delFunction)
+           Case EventRegistrationEnum.remove
+             m_dictCurrentCutterRadiusCompensationOffsetNumberChange.Remove(objKey)
+           Case EventRegistrationEnum.removeAll
+             m_dictCurrentCutterRadiusCompensationOffsetNumberChange = New Dictionary(Of CurrentCutterRadiusCompensationOffsetNumberChange.Key, CurrentCutterRadiusCompensationOffsetNumberChangeDelegate)
 
-       Select Case enEventRegistrationEnum
-         Case EventRegistrationEnum.add
-           m_dictCurrentCutterRadiusCompensationOffsetNumberChange.Add(objKey, delFunction)
-         Case EventRegistrationEnum.remove
+           Case Else
+             'throw exception
+             Throw New NotSupportedException("Invalid registration event arguments")
+         End Select
+       End SyncLock
+       Try
+         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+         m_ITools.CurrentCutterRadiusCompensationOffsetNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+         ' An add the controller refused leaves no entry, so it can be made again.
+         SyncLock m_objDictLock
            m_dictCurrentCutterRadiusCompensationOffsetNumberChange.Remove(objKey)
-         Case EventRegistrationEnum.removeAll
-           m_dictCurrentCutterRadiusCompensationOffsetNumberChange = New Dictionary(Of CurrentCutterRadiusCompensationOffsetNumberChange.Key, CurrentCutterRadiusCompensationOffsetNumberChangeDelegate)
-
-         Case Else
-           'throw exception
-           Throw New NotSupportedException("Invalid registration event arguments")
-       End Select
+         End SyncLock
+         Throw
+       End Try
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -701,10 +781,14 @@ Public Class CTools
    Private Sub fireCurrentToolNumberChange(e As CurrentToolNumberChange.Key, currentValue As Integer)
      Try
        ' UI thread invoke (Invoke, BeginInvoke force a UI thread invoke)
+       Dim delFunction As CurrentToolNumberChangeDelegate
+       SyncLock m_objDictLock
+         delFunction = m_dictCurrentToolNumberChange(e)
+       End SyncLock
        If m_ConnectionEngine.SyncInvokeObject IsNot Nothing Then
-          m_ConnectionEngine.SyncInvokeObject.Invoke(m_dictCurrentToolNumberChange(e), New Object() {currentValue})
+          m_ConnectionEngine.SyncInvokeObject.Invoke(delFunction, New Object() {currentValue})
        Else
-         m_dictCurrentToolNumberChange(e).Invoke(currentValue)
+         delFunction.Invoke(currentValue)
        End If
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -729,21 +813,30 @@ Public Class CTools
          m_CurrentToolNumberChangeShim.RegisterEvent()
        End If
 
-       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-       m_ITools.CurrentToolNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       SyncLock m_objDictLock
+         Select Case enEventRegistrationEnum
+           Case EventRegistrationEnum.add
+             m_dictCurrentToolNumberChange.Add(objKey, delFunction)
+           Case EventRegistrationEnum.remove
+             m_dictCurrentToolNumberChange.Remove(objKey)
+           Case EventRegistrationEnum.removeAll
+             m_dictCurrentToolNumberChange = New Dictionary(Of CurrentToolNumberChange.Key, CurrentToolNumberChangeDelegate)
 
-       Select Case enEventRegistrationEnum
-         Case EventRegistrationEnum.add
-           m_dictCurrentToolNumberChange.Add(objKey, delFunction)
-         Case EventRegistrationEnum.remove
+           Case Else
+             'throw exception
+             Throw New NotSupportedException("Invalid registration event arguments")
+         End Select
+       End SyncLock
+       Try
+         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+         m_ITools.CurrentToolNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+         ' An add the controller refused leaves no entry, so it can be made again.
+         SyncLock m_objDictLock
            m_dictCurrentToolNumberChange.Remove(objKey)
-         Case EventRegistrationEnum.removeAll
-           m_dictCurrentToolNumberChange = New Dictionary(Of CurrentToolNumberChange.Key, CurrentToolNumberChangeDelegate)
-
-         Case Else
-           'throw exception
-           Throw New NotSupportedException("Invalid registration event arguments")
-       End Select
+         End SyncLock
+         Throw
+       End Try
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -764,7 +857,11 @@ Public Class CTools
    ''' </summary>
    Private Sub fireCurrentToolLengthOffsetNumberChange(e As CurrentToolLengthOffsetNumberChange.Key, currentValue As Integer)
      Try
-       m_ConnectionEngine.FireEventDelegate(m_dictCurrentToolLengthOffsetNumberChange(e), currentValue)
+       Dim delFunction As CurrentToolLengthOffsetNumberChangeDelegate
+       SyncLock m_objDictLock
+         delFunction = m_dictCurrentToolLengthOffsetNumberChange(e)
+       End SyncLock
+       m_ConnectionEngine.FireEventDelegate(delFunction, currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -788,21 +885,30 @@ Public Class CTools
          m_CurrentToolLengthOffsetNumberChangeShim.RegisterEvent()
        End If
 
-       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-       m_ITools.CurrentToolLengthOffsetNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       SyncLock m_objDictLock
+         Select Case enEventRegistrationEnum
+           Case EventRegistrationEnum.add
+             m_dictCurrentToolLengthOffsetNumberChange.Add(objKey, delFunction)
+           Case EventRegistrationEnum.remove
+             m_dictCurrentToolLengthOffsetNumberChange.Remove(objKey)
+           Case EventRegistrationEnum.removeAll
+             m_dictCurrentToolLengthOffsetNumberChange = New Dictionary(Of CurrentToolLengthOffsetNumberChange.Key, CurrentToolLengthOffsetNumberChangeDelegate)
 
-       Select Case enEventRegistrationEnum
-         Case EventRegistrationEnum.add
-           m_dictCurrentToolLengthOffsetNumberChange.Add(objKey, delFunction)
-         Case EventRegistrationEnum.remove
+           Case Else
+             'throw exception
+             Throw New NotSupportedException("Invalid registration event arguments")
+         End Select
+       End SyncLock
+       Try
+         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+         m_ITools.CurrentToolLengthOffsetNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
+       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
+         ' An add the controller refused leaves no entry, so it can be made again.
+         SyncLock m_objDictLock
            m_dictCurrentToolLengthOffsetNumberChange.Remove(objKey)
-         Case EventRegistrationEnum.removeAll
-           m_dictCurrentToolLengthOffsetNumberChange = New Dictionary(Of CurrentToolLengthOffsetNumberChange.Key, CurrentToolLengthOffsetNumberChangeDelegate)
-
-         Case Else
-           'throw exception
-           Throw New NotSupportedException("Invalid registration event arguments")
-       End Select
+         End SyncLock
+         Throw
+       End Try
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
