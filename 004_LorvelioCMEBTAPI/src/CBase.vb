@@ -32,4 +32,29 @@
         End Set
     End Property
 
+    ''' <summary>
+    '''     Reads the delegate registered for a key under the lock that guards its dictionary, as
+    '''     change notifications arrive on another thread than the registrations.
+    ''' </summary>
+    Friend Shared Function LockedDelegate(Of TKey, TDelegate)(ByVal dictLock As Object, ByVal dict As Dictionary(Of TKey, TDelegate), ByVal key As TKey) As TDelegate
+        SyncLock dictLock
+            Return dict(key)
+        End SyncLock
+    End Function
+
+    ''' <summary>
+    '''     Makes the remote registration once the dictionary holds the change. An add the controller
+    '''     refuses leaves no entry, so it can be made again.
+    ''' </summary>
+    Friend Shared Sub RegisterRemotely(Of TKey, TDelegate)(ByVal remoteRegistration As Action, ByVal enEventRegistrationEnum As Enumerations.EventRegistrationEnum, ByVal dictLock As Object, ByVal dict As Dictionary(Of TKey, TDelegate), ByVal key As TKey)
+        Try
+            remoteRegistration()
+        Catch When enEventRegistrationEnum = Enumerations.EventRegistrationEnum.add
+            SyncLock dictLock
+                dict.Remove(key)
+            End SyncLock
+            Throw
+        End Try
+    End Sub
+
 End Class

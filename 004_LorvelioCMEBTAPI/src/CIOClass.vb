@@ -52,11 +52,8 @@ Partial Public Class CIO
         Try
             ' The lookup throws KeyNotFoundException when the key was removed after the change
             ' was raised but before this lookup ran.
-            Dim delFunction As InputBitIOChangeDelegate
-            SyncLock m_objDictLock
-                delFunction = m_dictInputBitIOChange(e)
-            End SyncLock
-            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, e.Bits, enCurrentValue)
+            s_connectionEngine.FireEventDelegate(
+                LockedDelegate(m_objDictLock, m_dictInputBitIOChange, e), e.AddressIndex, e.Bits, enCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -72,11 +69,8 @@ Partial Public Class CIO
     ''' </summary>
     Private Sub FireOutputBitIOChange(ByVal e As OutputBitIOChange.Key, ByVal enCurrentValue As OnOffStateEnum)
         Try
-            Dim delFunction As OutputBitIOChangeDelegate
-            SyncLock m_objDictLock
-                delFunction = m_dictOutputBitIOChange(e)
-            End SyncLock
-            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, e.Bits, enCurrentValue)
+            s_connectionEngine.FireEventDelegate(
+                LockedDelegate(m_objDictLock, m_dictOutputBitIOChange, e), e.AddressIndex, e.Bits, enCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -91,11 +85,8 @@ Partial Public Class CIO
     ''' </summary>
     Private Sub FireInputWordIOChange(ByVal e As InputWordIOChange.Key, ByVal intCurrentValue As Int32)
         Try
-            Dim delFunction As InputWordIOChangeDelegate
-            SyncLock m_objDictLock
-                delFunction = m_dictInputWordIOChange(e)
-            End SyncLock
-            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, intCurrentValue)
+            s_connectionEngine.FireEventDelegate(
+                LockedDelegate(m_objDictLock, m_dictInputWordIOChange, e), e.AddressIndex, intCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -106,11 +97,8 @@ Partial Public Class CIO
 
     Private Sub FireOutputWordIOChange(ByVal e As OutputWordIOChange.Key, ByVal intCurrentValue As Int32)
         Try
-            Dim delFunction As OutputWordIOChangeDelegate
-            SyncLock m_objDictLock
-                delFunction = m_dictOutputWordIOChange(e)
-            End SyncLock
-            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, intCurrentValue)
+            s_connectionEngine.FireEventDelegate(
+                LockedDelegate(m_objDictLock, m_dictOutputWordIOChange, e), e.AddressIndex, intCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -124,11 +112,8 @@ Partial Public Class CIO
     ''' </summary>
     Private Sub FireInputLongWordIOChange(ByVal e As InputLongWordIOChange.Key, ByVal intCurrentValue As Int32)
         Try
-            Dim delFunction As InputLongWordIOChangeDelegate
-            SyncLock m_objDictLock
-                delFunction = m_dictInputLongWordIOChange(e)
-            End SyncLock
-            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, intCurrentValue)
+            s_connectionEngine.FireEventDelegate(
+                LockedDelegate(m_objDictLock, m_dictInputLongWordIOChange, e), e.AddressIndex, intCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -139,11 +124,8 @@ Partial Public Class CIO
 
     Private Sub FireOutputLongWordIOChange(ByVal e As OutputLongWordIOChange.Key, ByVal intCurrentValue As Int32)
         Try
-            Dim delFunction As OutputLongWordIOChangeDelegate
-            SyncLock m_objDictLock
-                delFunction = m_dictOutputLongWordIOChange(e)
-            End SyncLock
-            s_connectionEngine.FireEventDelegate(delFunction, e.AddressIndex, intCurrentValue)
+            s_connectionEngine.FireEventDelegate(
+                LockedDelegate(m_objDictLock, m_dictOutputLongWordIOChange, e), e.AddressIndex, intCurrentValue)
         Catch exKey As KeyNotFoundException
             'Keys can be removed before realizing the event, so we catch that here.
         Catch ex As Exception
@@ -267,15 +249,7 @@ Partial Public Class CIO
                         m_dictInputBitIOChange.Clear()
                 End Select
             End SyncLock
-            Try
-                m_iIO.InputBitIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-                ' An add the controller refused leaves no entry, so it can be made again.
-                SyncLock m_objDictLock
-                    m_dictInputBitIOChange.Remove(objEventRegister)
-                End SyncLock
-                Throw
-            End Try
+            RegisterRemotely(Sub() m_iIO.InputBitIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictInputBitIOChange, objEventRegister)
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)
@@ -315,15 +289,7 @@ Partial Public Class CIO
                         m_dictOutputBitIOChange.Clear()
                 End Select
             End SyncLock
-            Try
-                m_iIO.OutputBitIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-                ' An add the controller refused leaves no entry, so it can be made again.
-                SyncLock m_objDictLock
-                    m_dictOutputBitIOChange.Remove(objEventRegister)
-                End SyncLock
-                Throw
-            End Try
+            RegisterRemotely(Sub() m_iIO.OutputBitIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictOutputBitIOChange, objEventRegister)
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)
@@ -360,15 +326,7 @@ Partial Public Class CIO
                         m_dictInputWordIOChange.Clear()
                 End Select
             End SyncLock
-            Try
-                m_iIO.InputWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-                ' An add the controller refused leaves no entry, so it can be made again.
-                SyncLock m_objDictLock
-                    m_dictInputWordIOChange.Remove(objEventRegister)
-                End SyncLock
-                Throw
-            End Try
+            RegisterRemotely(Sub() m_iIO.InputWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictInputWordIOChange, objEventRegister)
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)
@@ -405,15 +363,7 @@ Partial Public Class CIO
                         m_dictOutputWordIOChange.Clear()
                 End Select
             End SyncLock
-            Try
-                m_iIO.OutputWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-                ' An add the controller refused leaves no entry, so it can be made again.
-                SyncLock m_objDictLock
-                    m_dictOutputWordIOChange.Remove(objEventRegister)
-                End SyncLock
-                Throw
-            End Try
+            RegisterRemotely(Sub() m_iIO.OutputWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictOutputWordIOChange, objEventRegister)
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)
@@ -450,15 +400,7 @@ Partial Public Class CIO
                         m_dictInputLongWordIOChange.Clear()
                 End Select
             End SyncLock
-            Try
-                m_iIO.InputLongWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-                ' An add the controller refused leaves no entry, so it can be made again.
-                SyncLock m_objDictLock
-                    m_dictInputLongWordIOChange.Remove(objEventRegister)
-                End SyncLock
-                Throw
-            End Try
+            RegisterRemotely(Sub() m_iIO.InputLongWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictInputLongWordIOChange, objEventRegister)
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)
@@ -495,15 +437,7 @@ Partial Public Class CIO
                         m_dictOutputLongWordIOChange.Clear()
                 End Select
             End SyncLock
-            Try
-                m_iIO.OutputLongWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum)
-            Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-                ' An add the controller refused leaves no entry, so it can be made again.
-                SyncLock m_objDictLock
-                    m_dictOutputLongWordIOChange.Remove(objEventRegister)
-                End SyncLock
-                Throw
-            End Try
+            RegisterRemotely(Sub() m_iIO.OutputLongWordIOChangeEventRegistration(objEventRegister, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictOutputLongWordIOChange, objEventRegister)
         Catch ex As Exception
             logDebug.LogException(ex)
             Throw New CRegistrationException(ex.Message, ex)

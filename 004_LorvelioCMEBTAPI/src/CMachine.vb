@@ -177,11 +177,7 @@ Public Class CMachine
     ''' </summary>
     Private Sub fireCurrentAlarmChange(ByVal e As Machine.CurrentAlarm.Key, currentValue As CCurrentAlarm)
         Try
-            Dim delFunction As CurrentAlarmChangeDelegate
-            SyncLock m_objDictLock
-                delFunction = m_dictCurrentAlarmChange(e)
-            End SyncLock
-            m_ConnectionEngine.FireEventDelegate(delFunction, currentValue)
+            m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictCurrentAlarmChange, e), currentValue)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
         End Try
@@ -221,15 +217,7 @@ Public Class CMachine
                         Throw New NotSupportedException("Invalid registration event arguments")
                 End Select
             End SyncLock
-            Try
-                m_IMachine.CurrentAlarmChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
-            Catch When enEventRegistrationEnum = Enumerations.EventRegistrationEnum.add
-                ' An add the controller refused leaves no entry, so it can be made again.
-                SyncLock m_objDictLock
-                    m_dictCurrentAlarmChange.Remove(key)
-                End SyncLock
-                Throw
-            End Try
+            RegisterRemotely(Sub() m_IMachine.CurrentAlarmChangeRegistration(key, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictCurrentAlarmChange, key)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
             Throw New CRegistrationException(ex.Message, ex)
@@ -238,11 +226,7 @@ Public Class CMachine
 
     Private Sub fireExecutionModeChange(ByVal e As Machine.ExecutionMode.Key, currentValue As Enumerations.ExecutionModeEnum)
         Try
-            Dim delFunction As ExecutionModeChangeDelegate
-            SyncLock m_objDictLock
-                delFunction = m_dictExecutionModeChange(e)
-            End SyncLock
-            m_ConnectionEngine.FireEventDelegate(delFunction, currentValue)
+            m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictExecutionModeChange, e), currentValue)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
         End Try
@@ -272,15 +256,7 @@ Public Class CMachine
                         Throw New NotSupportedException("Invalid registration event arguments")
                 End Select
             End SyncLock
-            Try
-                m_IMachine.ExecutionModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
-            Catch When enEventRegistrationEnum = Enumerations.EventRegistrationEnum.add
-                ' An add the controller refused leaves no entry, so it can be made again.
-                SyncLock m_objDictLock
-                    m_dictExecutionModeChange.Remove(key)
-                End SyncLock
-                Throw
-            End Try
+            RegisterRemotely(Sub() m_IMachine.ExecutionModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictExecutionModeChange, key)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
             Throw New CRegistrationException(ex.Message, ex)
@@ -289,11 +265,7 @@ Public Class CMachine
 
     Private Sub firePanelModeChange(ByVal e As Machine.PanelMode.Key, currentValue As Enumerations.PanelModeEnum)
         Try
-            Dim delFunction As PanelModeChangeDelegate
-            SyncLock m_objDictLock
-                delFunction = m_dictPanelModeChange(e)
-            End SyncLock
-            m_ConnectionEngine.FireEventDelegate(delFunction, currentValue)
+            m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictPanelModeChange, e), currentValue)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
         End Try
@@ -323,15 +295,7 @@ Public Class CMachine
                         Throw New NotSupportedException("Invalid registration event arguments")
                 End Select
             End SyncLock
-            Try
-                m_IMachine.PanelModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
-            Catch When enEventRegistrationEnum = Enumerations.EventRegistrationEnum.add
-                ' An add the controller refused leaves no entry, so it can be made again.
-                SyncLock m_objDictLock
-                    m_dictPanelModeChange.Remove(key)
-                End SyncLock
-                Throw
-            End Try
+            RegisterRemotely(Sub() m_IMachine.PanelModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictPanelModeChange, key)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
             Throw New CRegistrationException(ex.Message, ex)
@@ -340,11 +304,7 @@ Public Class CMachine
 
     Private Sub fireOperationModeChange(ByVal e As Machine.OperationMode.Key, currentValue As Enumerations.OperationModeEnum)
         Try
-            Dim delFunction As OperationModeChangeDelegate
-            SyncLock m_objDictLock
-                delFunction = m_dictOperationModeChange(e)
-            End SyncLock
-            m_ConnectionEngine.FireEventDelegate(delFunction, currentValue)
+            m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictOperationModeChange, e), currentValue)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
         End Try
@@ -374,15 +334,7 @@ Public Class CMachine
                         Throw New NotSupportedException("Invalid registration event arguments")
                 End Select
             End SyncLock
-            Try
-                m_IMachine.OperationModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum)
-            Catch When enEventRegistrationEnum = Enumerations.EventRegistrationEnum.add
-                ' An add the controller refused leaves no entry, so it can be made again.
-                SyncLock m_objDictLock
-                    m_dictOperationModeChange.Remove(key)
-                End SyncLock
-                Throw
-            End Try
+            RegisterRemotely(Sub() m_IMachine.OperationModeChangeRegistration(key, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictOperationModeChange, key)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
             Throw New CRegistrationException(ex.Message, ex)

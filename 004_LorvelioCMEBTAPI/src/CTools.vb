@@ -330,11 +330,7 @@ Public Class CTools
    ''' </summary>
    Private Sub fireToolLifeChange(e As ToolLifeChange.Key, currentValue As Integer)
      Try
-       Dim delFunction As ToolLifeChangeDelegate
-       SyncLock m_objDictLock
-         delFunction = m_dictToolLifeChange(e)
-       End SyncLock
-       m_ConnectionEngine.FireEventDelegate(delFunction, e.ToolNo, currentValue)
+       m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictToolLifeChange, e), e.ToolNo, currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -383,16 +379,8 @@ Public Class CTools
              Throw New NotSupportedException("Invalid registration event arguments")
          End Select
        End SyncLock
-       Try
-         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-         m_ITools.ToolLifeChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
-       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-         ' An add the controller refused leaves no entry, so it can be made again.
-         SyncLock m_objDictLock
-           m_dictToolLifeChange.Remove(objKey)
-         End SyncLock
-         Throw
-       End Try
+       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+       RegisterRemotely(Sub() m_ITools.ToolLifeChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictToolLifeChange, objKey)
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -413,11 +401,7 @@ Public Class CTools
    ''' </summary>
    Private Sub fireToolLifeRemainingChange(e As ToolLifeRemainingChange.Key, currentValue As Integer)
      Try
-       Dim delFunction As ToolLifeRemainingChangeDelegate
-       SyncLock m_objDictLock
-         delFunction = m_dictToolLifeRemainingChange(e)
-       End SyncLock
-       m_ConnectionEngine.FireEventDelegate(delFunction, e.ToolNo, currentValue)
+       m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictToolLifeRemainingChange, e), e.ToolNo, currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -457,16 +441,8 @@ Public Class CTools
              Throw New NotSupportedException("Invalid registration event arguments")
          End Select
        End SyncLock
-       Try
-         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-         m_ITools.ToolLifeRemainingChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
-       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-         ' An add the controller refused leaves no entry, so it can be made again.
-         SyncLock m_objDictLock
-           m_dictToolLifeRemainingChange.Remove(objKey)
-         End SyncLock
-         Throw
-       End Try
+       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+       RegisterRemotely(Sub() m_ITools.ToolLifeRemainingChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictToolLifeRemainingChange, objKey)
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -487,11 +463,7 @@ Public Class CTools
    ''' </summary>
    Private Sub fireToolLifeStatusChange(e As ToolLifeStatusChange.Key, currentValue As ToolLifeStatusEnum)
      Try
-       Dim delFunction As ToolLifeStatusChangeDelegate
-       SyncLock m_objDictLock
-         delFunction = m_dictToolLifeStatusChange(e)
-       End SyncLock
-       m_ConnectionEngine.FireEventDelegate(delFunction, e.ToolNo, currentValue)
+       m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictToolLifeStatusChange, e), e.ToolNo, currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -531,16 +503,8 @@ Public Class CTools
              Throw New NotSupportedException("Invalid registration event arguments")
          End Select
        End SyncLock
-       Try
-         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-         m_ITools.ToolLifeStatusChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
-       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-         ' An add the controller refused leaves no entry, so it can be made again.
-         SyncLock m_objDictLock
-           m_dictToolLifeStatusChange.Remove(objKey)
-         End SyncLock
-         Throw
-       End Try
+       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+       RegisterRemotely(Sub() m_ITools.ToolLifeStatusChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictToolLifeStatusChange, objKey)
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -561,11 +525,7 @@ Public Class CTools
    ''' </summary>
    Private Sub fireToolLengthOffsetChange(e As ToolLengthOffsetChange.Key, currentValue As Double)
      Try
-       Dim delFunction As ToolLengthOffsetChangeDelegate
-       SyncLock m_objDictLock
-         delFunction = m_dictToolLengthOffsetChange(e)
-       End SyncLock
-       m_ConnectionEngine.FireEventDelegate(delFunction, e.ToolOffsetNo, currentValue)
+       m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictToolLengthOffsetChange, e), e.ToolOffsetNo, currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -603,16 +563,8 @@ Public Class CTools
              Throw New NotSupportedException("Invalid registration event arguments")
          End Select
        End SyncLock
-       Try
-         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-         m_ITools.ToolLengthOffsetChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
-       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-         ' An add the controller refused leaves no entry, so it can be made again.
-         SyncLock m_objDictLock
-           m_dictToolLengthOffsetChange.Remove(objKey)
-         End SyncLock
-         Throw
-       End Try
+       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+       RegisterRemotely(Sub() m_ITools.ToolLengthOffsetChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictToolLengthOffsetChange, objKey)
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -633,11 +585,7 @@ Public Class CTools
    ''' </summary>
    Private Sub fireCutterRadiusCompensationOffsetChange(e As CutterRadiusCompensationOffsetChange.Key, currentValue As Double)
      Try
-       Dim delFunction As CutterRadiusCompensationOffsetChangeDelegate
-       SyncLock m_objDictLock
-         delFunction = m_dictCutterRadiusCompensationOffsetChange(e)
-       End SyncLock
-       m_ConnectionEngine.FireEventDelegate(delFunction, e.ToolOffsetNo, currentValue)
+       m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictCutterRadiusCompensationOffsetChange, e), e.ToolOffsetNo, currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -674,16 +622,8 @@ Public Class CTools
              Throw New NotSupportedException("Invalid registration event arguments")
          End Select
        End SyncLock
-       Try
-         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-         m_ITools.CutterRadiusCompensationOffsetChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
-       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-         ' An add the controller refused leaves no entry, so it can be made again.
-         SyncLock m_objDictLock
-           m_dictCutterRadiusCompensationOffsetChange.Remove(objKey)
-         End SyncLock
-         Throw
-       End Try
+       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+       RegisterRemotely(Sub() m_ITools.CutterRadiusCompensationOffsetChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictCutterRadiusCompensationOffsetChange, objKey)
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -704,11 +644,7 @@ Public Class CTools
    ''' </summary>
    Private Sub fireCurrentCutterRadiusCompensationOffsetNumberChange(e As CurrentCutterRadiusCompensationOffsetNumberChange.Key, intCurrentValue As Integer)
      Try
-       Dim delFunction As CurrentCutterRadiusCompensationOffsetNumberChangeDelegate
-       SyncLock m_objDictLock
-         delFunction = m_dictCurrentCutterRadiusCompensationOffsetNumberChange(e)
-       End SyncLock
-       m_ConnectionEngine.FireEventDelegate(delFunction, intCurrentValue)
+       m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictCurrentCutterRadiusCompensationOffsetNumberChange, e), intCurrentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -747,16 +683,8 @@ Public Class CTools
              Throw New NotSupportedException("Invalid registration event arguments")
          End Select
        End SyncLock
-       Try
-         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-         m_ITools.CurrentCutterRadiusCompensationOffsetNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
-       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-         ' An add the controller refused leaves no entry, so it can be made again.
-         SyncLock m_objDictLock
-           m_dictCurrentCutterRadiusCompensationOffsetNumberChange.Remove(objKey)
-         End SyncLock
-         Throw
-       End Try
+       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+       RegisterRemotely(Sub() m_ITools.CurrentCutterRadiusCompensationOffsetNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictCurrentCutterRadiusCompensationOffsetNumberChange, objKey)
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -781,10 +709,7 @@ Public Class CTools
    Private Sub fireCurrentToolNumberChange(e As CurrentToolNumberChange.Key, currentValue As Integer)
      Try
        ' UI thread invoke (Invoke, BeginInvoke force a UI thread invoke)
-       Dim delFunction As CurrentToolNumberChangeDelegate
-       SyncLock m_objDictLock
-         delFunction = m_dictCurrentToolNumberChange(e)
-       End SyncLock
+       Dim delFunction As CurrentToolNumberChangeDelegate = LockedDelegate(m_objDictLock, m_dictCurrentToolNumberChange, e)
        If m_ConnectionEngine.SyncInvokeObject IsNot Nothing Then
           m_ConnectionEngine.SyncInvokeObject.Invoke(delFunction, New Object() {currentValue})
        Else
@@ -827,16 +752,8 @@ Public Class CTools
              Throw New NotSupportedException("Invalid registration event arguments")
          End Select
        End SyncLock
-       Try
-         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-         m_ITools.CurrentToolNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
-       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-         ' An add the controller refused leaves no entry, so it can be made again.
-         SyncLock m_objDictLock
-           m_dictCurrentToolNumberChange.Remove(objKey)
-         End SyncLock
-         Throw
-       End Try
+       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+       RegisterRemotely(Sub() m_ITools.CurrentToolNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictCurrentToolNumberChange, objKey)
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
@@ -857,11 +774,7 @@ Public Class CTools
    ''' </summary>
    Private Sub fireCurrentToolLengthOffsetNumberChange(e As CurrentToolLengthOffsetNumberChange.Key, currentValue As Integer)
      Try
-       Dim delFunction As CurrentToolLengthOffsetNumberChangeDelegate
-       SyncLock m_objDictLock
-         delFunction = m_dictCurrentToolLengthOffsetNumberChange(e)
-       End SyncLock
-       m_ConnectionEngine.FireEventDelegate(delFunction, currentValue)
+       m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictCurrentToolLengthOffsetNumberChange, e), currentValue)
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
      End Try
@@ -899,16 +812,8 @@ Public Class CTools
              Throw New NotSupportedException("Invalid registration event arguments")
          End Select
        End SyncLock
-       Try
-         'RealValue event registration is done in the connection engine shim, only do dictionary reg here
-         m_ITools.CurrentToolLengthOffsetNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum)
-       Catch When enEventRegistrationEnum = EventRegistrationEnum.add
-         ' An add the controller refused leaves no entry, so it can be made again.
-         SyncLock m_objDictLock
-           m_dictCurrentToolLengthOffsetNumberChange.Remove(objKey)
-         End SyncLock
-         Throw
-       End Try
+       'RealValue event registration is done in the connection engine shim, only do dictionary reg here
+       RegisterRemotely(Sub() m_ITools.CurrentToolLengthOffsetNumberChangeEventRegistration(objKey, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictCurrentToolLengthOffsetNumberChange, objKey)
 
      Catch ex As Exception
        logDebug.LogException(ex, Nothing, EventLogEntryType.Error)

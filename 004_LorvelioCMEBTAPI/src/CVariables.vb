@@ -73,11 +73,7 @@ Public Class CVariables
         Try
             ' A notification for a key that is not in the dictionary throws KeyNotFoundException.
             ' That exception is logged here and does not reach the remote caller.
-            Dim delFunction As CommonVariableChangeDelegate
-            SyncLock m_objDictLock
-                    delFunction = m_dictCommonVariableChange(e)
-            End SyncLock
-            m_ConnectionEngine.FireEventDelegate(delFunction, e.variableNumber, currentValue)
+            m_ConnectionEngine.FireEventDelegate(LockedDelegate(m_objDictLock, m_dictCommonVariableChange, e), e.variableNumber, currentValue)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
         End Try
@@ -98,29 +94,21 @@ Public Class CVariables
             ' The dictionary (m_dictCommonVariableChange) is changed before the call to CommonVariableEventRegistration, so a change
             ' notification sent right after the remote registration finds its key in fireCommonVariableChange.
             SyncLock m_objDictLock
-            Select Case enEventRegistrationEnum
-                Case Enumerations.EventRegistrationEnum.add
-                    ' A second add for an equal key makes Dictionary.Add throw ArgumentException,
-                    ' which reaches the caller as CRegistrationException.
-                    m_dictCommonVariableChange.Add(key, delFunction)
-                Case Enumerations.EventRegistrationEnum.remove
-                    ' Removing a key that was never added is ignored without an error.
-                    m_dictCommonVariableChange.Remove(key)
-                Case Enumerations.EventRegistrationEnum.removeAll
-                    m_dictCommonVariableChange = New Dictionary(Of Variables.CommonVariable.Key, CommonVariableChangeDelegate)
-                Case Else
-                    Throw New NotSupportedException("Invalid registration event arguments")
-            End Select
+                Select Case enEventRegistrationEnum
+                    Case Enumerations.EventRegistrationEnum.add
+                        ' A second add for an equal key makes Dictionary.Add throw ArgumentException,
+                        ' which reaches the caller as CRegistrationException.
+                        m_dictCommonVariableChange.Add(key, delFunction)
+                    Case Enumerations.EventRegistrationEnum.remove
+                        ' Removing a key that was never added is ignored without an error.
+                        m_dictCommonVariableChange.Remove(key)
+                    Case Enumerations.EventRegistrationEnum.removeAll
+                        m_dictCommonVariableChange = New Dictionary(Of Variables.CommonVariable.Key, CommonVariableChangeDelegate)
+                    Case Else
+                        Throw New NotSupportedException("Invalid registration event arguments")
+                End Select
             End SyncLock
-            Try
-                m_IVariables.CommonVariableEventRegistration(key, m_strClientId, enEventRegistrationEnum)
-            Catch When enEventRegistrationEnum = Enumerations.EventRegistrationEnum.add
-                ' An add the controller refused leaves no entry, so it can be made again.
-                SyncLock m_objDictLock
-                    m_dictCommonVariableChange.Remove(key)
-                End SyncLock
-                Throw
-            End Try
+            RegisterRemotely(Sub() m_IVariables.CommonVariableEventRegistration(key, m_strClientId, enEventRegistrationEnum), enEventRegistrationEnum, m_objDictLock, m_dictCommonVariableChange, key)
         Catch ex As Exception
             logDebug.LogException(ex, Nothing, EventLogEntryType.Error)
             ' Every failure, including an unsupported registration value, reaches callers as
