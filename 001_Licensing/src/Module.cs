@@ -79,7 +79,6 @@ internal unsafe class Module
 	/// </summary>
 	public static System.Int32 p()
 	{
-	  System.Int32 value = 0;
-	  return value;
+	  return 0;
 	}
 }

@@ -55,77 +55,49 @@ namespace Lorvelio.Licensing
 
 		private void ThrowAE(int intFunctionId, string strMessage, string strError)
 		{
-			string strErrorCode = null;
-			string strErrorValue = null;
-			
-			strErrorCode = "";
-			strErrorCode = GetErrorCode(intFunctionId);
-			
-			strErrorValue = string.Format("{0} Failed to {1} - {2}", strErrorCode, strMessage, strError);
-			throw new ApplicationException(strErrorValue.ToString());
+			string strErrorCode = GetErrorCode(intFunctionId);
+			string strErrorValue = string.Format("{0} Failed to {1} - {2}", strErrorCode, strMessage, strError);
+			throw new ApplicationException(strErrorValue);
 
 		}
 
 
 		private void ThrowARGE(int intFunctionId, string strMessage, string strError)
 		{
-			string strErrorCode = null;
-			string strErrorValue = null;
-			
-			strErrorCode = "";
-			strErrorCode = GetErrorCode(intFunctionId);
-			
-			strErrorValue = string.Format("{0} Failed to {1} - {2}", strErrorCode, strMessage, strError);
-			throw new ArgumentOutOfRangeException(strErrorValue.ToString());
+			string strErrorCode = GetErrorCode(intFunctionId);
+			string strErrorValue = string.Format("{0} Failed to {1} - {2}", strErrorCode, strMessage, strError);
+			throw new ArgumentOutOfRangeException(strErrorValue);
 
 		}
 
 		private void ThrowNE(int intFunctionId, string strMessage, string strError)
 		{
-			string strErrorCode = null;
-			string strErrorValue = null;
-			
-			strErrorCode = "";
-			strErrorCode = GetErrorCode(intFunctionId);
-			
-			strErrorValue = string.Format("{0} Failed to {1} - {2}", strErrorCode, strMessage, strError);
-			throw new NotSupportedException(strErrorValue.ToString());
+			string strErrorCode = GetErrorCode(intFunctionId);
+			string strErrorValue = string.Format("{0} Failed to {1} - {2}", strErrorCode, strMessage, strError);
+			throw new NotSupportedException(strErrorValue);
 
 		}
 
 		private string GetErrorCode(int intErrorCode)
 		{
-			string strErrorCode=null;
-			strErrorCode="";
-			
 			// Every argument is a string, so the numeric format specifiers have no effect and
 			// nothing is padded. For example, function 12 gives "E010800112".
-			strErrorCode = string.Format("E{0:0000}{1:000}{2:0000}", "0108", m_strClassId, intErrorCode.ToString());
-			string strLBL = strErrorCode;
-			return strLBL;
+			return string.Format("E{0:0000}{1:000}{2:0000}", "0108", m_strClassId, intErrorCode.ToString());
 		}
 
 		private string GetExceptionErrorCode(int intErrorCode)
 		{
-			string strErrorCode=null;
-			strErrorCode="";
 			// Moves exception codes into their own range. For example, 12 becomes 5012, giving
 			// "E01080015012".
 			intErrorCode = intErrorCode + 5000;
-			strErrorCode = string.Format("E{0:0000}{1:000}{2:0000}", "0108", m_strClassId, intErrorCode.ToString());
-			string strLBL = strErrorCode;
-			return strLBL;
+			return string.Format("E{0:0000}{1:000}{2:0000}", "0108", m_strClassId, intErrorCode.ToString());
 		}
 
 		private string GetErrorNumberFromErrorMessage(string strErrorCode)
 		{
-			string strError=null;
-			strError="";
 			// Throws ArgumentOutOfRangeException if the message is shorter than 12 characters.
 			// Only a four-digit function number yields a full 12-character code.
-			strError = strErrorCode.Substring(0,12);
-			string strLBL = strError;
-			return strLBL;
+			return strErrorCode.Substring(0,12);
 		}
 
 	}
