@@ -7,13 +7,12 @@ namespace Qs_stat {
     
     
     /// <summary>
-    /// Dispatch-only event sink, since InterfaceType 2 is InterfaceIsIDispatch: the component calls
-    /// these members by DispId, so the numbers must stay as they are while names and order can
-    /// change. TypeLibType 4096 marks it dispatchable.
+    /// Dispatch-only event sink, being InterfaceIsIDispatch: the component calls these members by
+    /// DispId, so the numbers must stay as they are while names and order can change.
     /// </summary>
-    [TypeLibType(((short)(4096)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable)]
     [Guid("BF95CF2C-954B-11D4-B1A1-00105AD88C31")]
-    [System.Runtime.InteropServices.InterfaceTypeAttribute(((short)(2)))]
+    [InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
     [ComImport()]
     public interface IDispQsEvents {
         
@@ -119,11 +118,11 @@ namespace Qs_stat {
     }
     
     /// <summary>
-    /// Enumerator over catalogues, walked with First then Next calls on the same handle; 4160
-    /// combines the dual and dispatchable type-library flags, so calls may arrive either through
-    /// the vtable or through IDispatch.
+    /// Enumerator over catalogues, walked with First then Next calls on the same handle; the dual
+    /// and dispatchable type-library flags mean calls may arrive either through the vtable or
+    /// through IDispatch.
     /// </summary>
-    [TypeLibType(((short)(4160)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     [Guid("08D52F64-8D44-4C5B-AD0A-8EE723457006")]
     [ComImport()]
     public interface IEnumCatalogue {
@@ -185,7 +184,7 @@ namespace Qs_stat {
     /// Enumerator over saved database selection names; DispId 4 is not used here, so the dispatch
     /// numbers are not contiguous.
     /// </summary>
-    [TypeLibType(((short)(4160)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     [Guid("BF95CF2D-954B-11D4-B1A1-00105AD88C31")]
     [ComImport()]
     public interface IEnumDBSelectionName {
@@ -218,7 +217,7 @@ namespace Qs_stat {
     /// Enumerator over part, characteristic and value fields, each walked with its own First and
     /// Next pair.
     /// </summary>
-    [TypeLibType(((short)(4160)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     [Guid("EF6F92BE-9133-4110-AF93-D285F456AFB0")]
     [ComImport()]
     public interface IEnumDatabaseFields {
@@ -255,7 +254,7 @@ namespace Qs_stat {
     /// <summary>
     /// Enumerator over evaluation strategies filtered by Modul and Study.
     /// </summary>
-    [TypeLibType(((short)(4160)))]
+    [TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual)]
     [Guid("7284B001-8733-11D5-A75B-00105A274BB6")]
     [ComImport()]
     public interface IEnumEvaluationStrategy {

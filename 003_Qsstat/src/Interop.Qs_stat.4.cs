@@ -3,12 +3,11 @@
 namespace Qs_stat
 {
     /// <summary>
-    /// The flag value 4160 is 0x1040, which is FDispatchable (0x1000) plus FDual (0x40). Callers
-    /// can bind either through IDispatch by DispId or through the vtable. The GUID and ComImport
-    /// tie this declaration to the registered type library interface, so the GUID must stay exactly
-    /// as it is.
+    /// The flags are FDispatchable plus FDual: callers can bind either through IDispatch by DispId
+    /// or through the vtable. The GUID and ComImport tie this declaration to the registered type
+    /// library interface, so the GUID must stay exactly as it is.
     /// </summary>
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)4160)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable | System.Runtime.InteropServices.TypeLibTypeFlags.FDual)]
     [System.Runtime.InteropServices.GuidAttribute("BF95CF2E-954B-11D4-B1A1-00105AD88C31")]
     [System.Runtime.InteropServices.ComImport()]
     public interface IEnumFieldKeyName
@@ -66,7 +65,7 @@ namespace Qs_stat
         void GetCharFieldName([System.Runtime.InteropServices.InAttribute()] int handle, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.OutAttribute()] ref int fieldKey, [System.Runtime.InteropServices.InAttribute()] int FieldSubKey, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.OutAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] ref string fieldName);
     }
 
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)4160)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable | System.Runtime.InteropServices.TypeLibTypeFlags.FDual)]
     [System.Runtime.InteropServices.GuidAttribute("7D9DF507-AF0E-11D4-B1AE-00105AD88C31")]
     [System.Runtime.InteropServices.ComImport()]
     public interface IEnumGraphic
@@ -96,7 +95,7 @@ namespace Qs_stat
         void GetGraphicName([System.Runtime.InteropServices.InAttribute()] int handle, [System.Runtime.InteropServices.InAttribute()] int Module, [System.Runtime.InteropServices.InAttribute()] int GraphicNr, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] out string GraphicName);
     }
 
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)4160)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable | System.Runtime.InteropServices.TypeLibTypeFlags.FDual)]
     [System.Runtime.InteropServices.GuidAttribute("7D9DF501-AF0E-11D4-B1AE-00105AD88C31")]
     [System.Runtime.InteropServices.ComImport()]
     public interface IEnumLanguage
@@ -126,7 +125,7 @@ namespace Qs_stat
         void GetFirstLanguageExt([System.Runtime.InteropServices.InAttribute()] int WeldeTroTool, [System.Runtime.InteropServices.InAttribute()] int WeldeTroID, [System.Runtime.InteropServices.InAttribute()] int Modul, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] out string language_str, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] out string language_shortStr, out int language);
     }
 
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)4160)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable | System.Runtime.InteropServices.TypeLibTypeFlags.FDual)]
     [System.Runtime.InteropServices.GuidAttribute("7D9DF503-AF0E-11D4-B1AE-00105AD88C31")]
     [System.Runtime.InteropServices.ComImport()]
     public interface IEnumModule
@@ -202,7 +201,7 @@ namespace Qs_stat
         void ISRepSysLTFree([System.Runtime.InteropServices.InAttribute()] int handle);
     }
 
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)4160)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable | System.Runtime.InteropServices.TypeLibTypeFlags.FDual)]
     [System.Runtime.InteropServices.GuidAttribute("2F62DDB0-E245-11D4-B1EB-00105AD88C31")]
     [System.Runtime.InteropServices.ComImport()]
     public interface IEnumPrinter
@@ -228,7 +227,7 @@ namespace Qs_stat
         void GetPrinterName([System.Runtime.InteropServices.InAttribute()] int handle, [System.Runtime.InteropServices.InAttribute()] int PrinterNr, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] out string PrinterName);
     }
 
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)4160)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable | System.Runtime.InteropServices.TypeLibTypeFlags.FDual)]
     [System.Runtime.InteropServices.GuidAttribute("7D9DF509-AF0E-11D4-B1AE-00105AD88C31")]
     [System.Runtime.InteropServices.ComImport()]
     public interface IEnumReport
@@ -253,7 +252,7 @@ namespace Qs_stat
         void GetReportName([System.Runtime.InteropServices.InAttribute()] int handle, [System.Runtime.InteropServices.InAttribute()] int Report_Nr, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] out string Report_Name, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] out string Report_Filename);
     }
 
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)4160)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable | System.Runtime.InteropServices.TypeLibTypeFlags.FDual)]
     [System.Runtime.InteropServices.GuidAttribute("05455C5E-4942-4D67-BE5A-A14985681124")]
     [System.Runtime.InteropServices.ComImport()]
     public interface IEnumStatAlarm
@@ -290,7 +289,7 @@ namespace Qs_stat
         void GetHeavyStatAlarmText([System.Runtime.InteropServices.InAttribute()] int handle, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object Alarm_EW_1, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object Alarm_EW_2, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object Alarm_QRK_L, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object Alarm_QRK_S, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object Alarm_CP, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] object Alarm_NO_SPC, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] out object AlarmSection, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] out object AlarmCode, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] out object AlarmText, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.Struct)] out object AlarmUserText);
     }
 
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)4160)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable | System.Runtime.InteropServices.TypeLibTypeFlags.FDual)]
     [System.Runtime.InteropServices.GuidAttribute("7D9DF505-AF0E-11D4-B1AE-00105AD88C31")]
     [System.Runtime.InteropServices.ComImport()]
     public interface IEnumStatResults
@@ -320,7 +319,7 @@ namespace Qs_stat
         void GetStatResultName([System.Runtime.InteropServices.InAttribute()] int handle, [System.Runtime.InteropServices.InAttribute()] int Module, [System.Runtime.InteropServices.InAttribute()] int StatResultKey, [System.Runtime.InteropServices.MarshalAs(System.Runtime.InteropServices.UnmanagedType.BStr)] out string StatResultName);
     }
 
-    [System.Runtime.InteropServices.TypeLibTypeAttribute((short)4160)]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable | System.Runtime.InteropServices.TypeLibTypeFlags.FDual)]
     [System.Runtime.InteropServices.GuidAttribute("7D5DDFF1-F296-11D4-B1FF-00105AD88C31")]
     [System.Runtime.InteropServices.ComImport()]
     public interface IEnumSystemAlarmText

@@ -8,9 +8,9 @@ namespace Qs_stat
     /// <summary>
     /// This interface and the coclass below share one GUID, so the runtime maps a 'new' on the
     /// interface to creating the coclass. Changing either GUID breaks activation of the registered
-    /// COM server. TypeLibType 2 is the FCanCreate flag, the same value the class declares by name.
+    /// COM server. Both carry the FCanCreate flag.
     /// </summary>
-    [TypeLibType((System.Int16)(2))]
+    [TypeLibType(TypeLibTypeFlags.FCanCreate)]
     [Guid("BF95CF3A-954B-11D4-B1A1-00105AD88C31")]
     [ComImport()]
     [CoClass(typeof(TQsstatRemoteControlClass))]

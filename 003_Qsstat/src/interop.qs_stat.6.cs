@@ -11,7 +11,7 @@ namespace Qs_stat
     /// Methods are dispatched through the COM vtable in declaration order, so members must stay in
     /// this order; the DispId values only matter to late-bound callers.
     /// </summary>
-    [ComImport, TypeLibType(0x1040), Guid("6893722D-E172-4694-96A6-E9330A164E82")]
+    [ComImport, TypeLibType(TypeLibTypeFlags.FDispatchable | TypeLibTypeFlags.FDual), Guid("6893722D-E172-4694-96A6-E9330A164E82")]
     public interface IUpload
     {
         /// <summary>
