@@ -61,7 +61,7 @@ namespace Qs_stat
 			// m_ConnectionPoint stays null so the next add retries.
 			Guid _IQsEvents = new Guid (0xbf95cf2f, 0x954b, 0x11d4, 0xb1, 0xa1, 0x00, 0x10, 0x5a, 0xd8, 0x8c, 0x31);
 			m_ConnectionPointContainer.FindConnectionPoint(ref _IQsEvents, out pCP);
-			m_ConnectionPoint = (IConnectionPoint) pCP;	
+			m_ConnectionPoint = pCP;	
 			// The list is replaced rather than cleared, because after the last removal it is null.
 			m_aEventSinkHelpers = new ArrayList();
 		}

@@ -41,25 +41,25 @@ namespace Qs_stat
         /// </summary>
         public int m_dwCookie;
 
-        public void OnGetAliveState(out int a)
+        public void OnGetAliveState(out int state)
         {
-            a = 0;
+            state = 0;
             // An exception thrown by the handler is not caught here and propagates back across the
             // COM call.
             if (m_OnGetAliveStateDelegate != null)
             {
                 // The delegate takes this as out, so a handler must assign it, and that value goes
                 // back to the caller. With no handler, 0 goes back.
-                m_OnGetAliveStateDelegate(out a);
+                m_OnGetAliveStateDelegate(out state);
                 return;
             }
         }
 
-        public void OnDataAvail(int a)
+        public void OnDataAvail(int NumOfChars)
         {
             if (m_OnDataAvailDelegate != null)
             {
-                m_OnDataAvailDelegate(a);
+                m_OnDataAvailDelegate(NumOfChars);
                 return;
             }
         }
@@ -82,29 +82,29 @@ namespace Qs_stat
             }
         }
 
-        public void OnError(int a)
+        public void OnError(int ErrorCode)
         {
             if (m_OnErrorDelegate != null)
             {
-                m_OnErrorDelegate(a);
+                m_OnErrorDelegate(ErrorCode);
                 return;
             }
         }
 
-        public void OnStatisticalAlarm(uint a, uint b, uint c, uint d, uint e, uint f, int g, int h, int i, int j)
+        public void OnStatisticalAlarm(uint Alarm_EW_1, uint Alarm_EW_2, uint Alarm_QRK_L, uint Alarm_QRK_S, uint Alarm_CP, uint Alarm_NO_SPC, int Part_Nr, int Char_Nr, int Value_Nr, int Sample_Nr)
         {
             if (m_OnStatisticalAlarmDelegate != null)
             {
-                m_OnStatisticalAlarmDelegate(a, b, c, d, e, f, g, h, i, j);
+                m_OnStatisticalAlarmDelegate(Alarm_EW_1, Alarm_EW_2, Alarm_QRK_L, Alarm_QRK_S, Alarm_CP, Alarm_NO_SPC, Part_Nr, Char_Nr, Value_Nr, Sample_Nr);
                 return;
             }
         }
 
-        public void OnSystemAlarm(uint a)
+        public void OnSystemAlarm(uint AlarmCode)
         {
             if (m_OnSystemAlarmDelegate != null)
             {
-                m_OnSystemAlarmDelegate(a);
+                m_OnSystemAlarmDelegate(AlarmCode);
                 return;
             }
         }
@@ -113,56 +113,56 @@ namespace Qs_stat
         /// All fifteen arguments are passed in the same order as received, so the delegate's
         /// parameter order must match this method's exactly.
         /// </summary>
-        public void OnUploadProgress(int a, int b, string c, int d, int e, int f, string g, int h, string i, int j, int k, int l, int m, string n, int o)
+        public void OnUploadProgress(int UploadChildHandle, int UploadState, string filename, int FileNo, int NumOfFiles, int PartNo, string PartKey, int CharNo, string CharKey, int NumOfChars, int ValueNo, int NumOfValues, int ErrorNo, string ErrorMsg, int TimeStamp)
         {
             if (m_OnUploadProgressDelegate != null)
             {
-                m_OnUploadProgressDelegate(a, b, c, d, e, f, g, h, i, j, k, l, m, n, o);
+                m_OnUploadProgressDelegate(UploadChildHandle, UploadState, filename, FileNo, NumOfFiles, PartNo, PartKey, CharNo, CharKey, NumOfChars, ValueNo, NumOfValues, ErrorNo, ErrorMsg, TimeStamp);
                 return;
             }
         }
 
-        public void OnDataAvailExt(int a, int b)
+        public void OnDataAvailExt(int handle, int NumOfChars)
         {
             if (m_OnDataAvailExtDelegate != null)
             {
-                m_OnDataAvailExtDelegate(a, b);
+                m_OnDataAvailExtDelegate(handle, NumOfChars);
                 return;
             }
         }
 
-        public void OnEvaluationDoneExt(int a)
+        public void OnEvaluationDoneExt(int handle)
         {
             if (m_OnEvaluationDoneExtDelegate != null)
             {
-                m_OnEvaluationDoneExtDelegate(a);
+                m_OnEvaluationDoneExtDelegate(handle);
                 return;
             }
         }
 
-        public void OnStatisticalAlarmExt(int a, uint b, uint c, uint d, uint e, uint f, uint g, int h, int i, int j, int k)
+        public void OnStatisticalAlarmExt(int handle, uint Alarm_EW_1, uint Alarm_EW_2, uint Alarm_QRK_L, uint Alarm_QRK_S, uint Alarm_CP, uint Alarm_NO_SPC, int Part_Nr, int Char_Nr, int Value_Nr, int Sample_Nr)
         {
             if (m_OnStatisticalAlarmExtDelegate != null)
             {
-                m_OnStatisticalAlarmExtDelegate(a, b, c, d, e, f, g, h, i, j, k);
+                m_OnStatisticalAlarmExtDelegate(handle, Alarm_EW_1, Alarm_EW_2, Alarm_QRK_L, Alarm_QRK_S, Alarm_CP, Alarm_NO_SPC, Part_Nr, Char_Nr, Value_Nr, Sample_Nr);
                 return;
             }
         }
 
-        public void OnSystemAlarmExt(int a, uint b)
+        public void OnSystemAlarmExt(int handle, uint AlarmCode)
         {
             if (m_OnSystemAlarmExtDelegate != null)
             {
-                m_OnSystemAlarmExtDelegate(a, b);
+                m_OnSystemAlarmExtDelegate(handle, AlarmCode);
                 return;
             }
         }
 
-        public void OnQueryOpen(int a, int b)
+        public void OnQueryOpen(int handle, int QueryHandle)
         {
             if (m_OnQueryOpenDelegate != null)
             {
-                m_OnQueryOpenDelegate(a, b);
+                m_OnQueryOpenDelegate(handle, QueryHandle);
                 return;
             }
         }
@@ -171,42 +171,42 @@ namespace Qs_stat
         /// The object parameters carry whatever the interop layer marshalled from the caller's
         /// variant arguments. They are passed on without any conversion.
         /// </summary>
-        public void OnStatisticalAlarmExtVA(int a, object b, object c, object d, object e, object f, object g, int h, int i, int j, int k)
+        public void OnStatisticalAlarmExtVA(int handle, object Alarm_EW_1, object Alarm_EW_2, object Alarm_QRK_L, object Alarm_QRK_S, object Alarm_CP, object Alarm_NO_SPC, int Part_Nr, int Char_Nr, int Value_Nr, int Sample_Nr)
         {
             if (m_OnStatisticalAlarmExtVADelegate != null)
             {
-                m_OnStatisticalAlarmExtVADelegate(a, b, c, d, e, f, g, h, i, j, k);
+                m_OnStatisticalAlarmExtVADelegate(handle, Alarm_EW_1, Alarm_EW_2, Alarm_QRK_L, Alarm_QRK_S, Alarm_CP, Alarm_NO_SPC, Part_Nr, Char_Nr, Value_Nr, Sample_Nr);
                 return;
             }
         }
 
-        public void OnApplicationClose(ref int a)
+        public void OnApplicationClose(ref int Accept)
         {
             if (m_OnApplicationCloseDelegate != null)
             {
                 // The handler may change the value, and it flows back to the application. With
                 // several handlers combined, each sees the value the previous one left.
-                m_OnApplicationCloseDelegate(ref a);
+                m_OnApplicationCloseDelegate(ref Accept);
                 return;
             }
         }
 
-        public void OnDataSourceBeforeClose(int a, int b, string c, ref int d)
+        public void OnDataSourceBeforeClose(int handle, int DataSourceType, string Name, ref int Accept)
         {
             if (m_OnDataSourceBeforeCloseDelegate != null)
             {
-                // Only d is passed by ref, so only it can be answered. With no handler, d returns
-                // as received.
-                m_OnDataSourceBeforeCloseDelegate(a, b, c, ref d);
+                // Only Accept is passed by ref, so only it can be answered. With no handler,
+                // Accept returns as received.
+                m_OnDataSourceBeforeCloseDelegate(handle, DataSourceType, Name, ref Accept);
                 return;
             }
         }
 
-        public void OnSavingDone(int a)
+        public void OnSavingDone(int handle)
         {
             if (m_OnSavingDoneDelegate != null)
             {
-                m_OnSavingDoneDelegate(a);
+                m_OnSavingDoneDelegate(handle);
                 return;
             }
         }
