@@ -161,9 +161,8 @@ namespace Statistics.Weldetro
             bmpObj = null;
             try
             {
-                if (_qsHandle <= 0) do { return false; } while (false);
-                int index = 0;
-                _qsStatServer?.GetGraphicExt(_qsHandle, graphicNr, graphicSubNr, 1,charNr1, 0,0,0, 1,charNr2, 0,0,0, width, height, 0,0,0, index, out bmpObj);
+                if (_qsHandle <= 0) return false;
+                _qsStatServer?.GetGraphicExt(_qsHandle, graphicNr, graphicSubNr, 1,charNr1, 0,0,0, 1,charNr2, 0,0,0, width, height, 0,0,0, 0, out bmpObj);
                 return bmpObj != null;
             }
             catch
@@ -186,7 +185,7 @@ namespace Statistics.Weldetro
                     // The column used for the value lookup is taken from the capability global
                     // info for this characteristic.
                     _qsStatServer.GetGlobalInfo(_qsHandle, 1, indexOfChar, (int)QsTokens.qsGlobalInfo.qsgiCap, out kColumn);
-                    _qsStatServer.GetValueInfo(_qsHandle, kField, 1, indexOfChar, kColumn, (byte)0, out val);
+                    _qsStatServer.GetValueInfo(_qsHandle, kField, 1, indexOfChar, kColumn, 0, out val);
                     // Double.Parse uses the current culture, so a server string formatted for
                     // another culture throws and the method returns NaN.
                     return Double.Parse(val);
@@ -223,7 +222,7 @@ namespace Statistics.Weldetro
             if (_qsHandle <= 0) return null;
             string sID = String.Empty;
             double dG = Double.NaN;
-            this._qsStatServer.GetStatResult(_qsHandle, resultKey, 1, indexOfChar, (byte)0, out sID, out dG);
+            this._qsStatServer.GetStatResult(_qsHandle, resultKey, 1, indexOfChar, 0, out sID, out dG);
             return new StatResult(sID, dG);
         }
 
@@ -318,7 +317,7 @@ namespace Statistics.Weldetro
 
                 // This builds a byte array of exactly the file size. FileGet fills an array to its
                 // current length, so the size has to be set before the call.
-                var FileContents = Array.CreateInstance(typeof(byte[]).GetElementType(), length + 1);
+                var FileContents = Array.CreateInstance(typeof(byte), length + 1);
                 FileSystem.FileGet(dataFile, ref FileContents, 1L);
 
                 byte[] output = new byte[length + 3];
