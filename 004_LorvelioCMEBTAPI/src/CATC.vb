@@ -189,9 +189,9 @@ Public Class CATC
     ''' <returns>ATC type</returns>
     ''' -----------------------------------------------------------------------------
     Public Function GetATCType() As ATCTypeEnum
-        ' Enum conversion keeps the number without validation. A value the NC returns that has no
-        ' ATCTypeEnum member still comes back, holding that raw number.
-        Return CType(m_IATC.GetATCType, ATCTypeEnum)
+        ' A value the NC returns that has no ATCTypeEnum member still comes back, holding that raw
+        ' number.
+        Return m_IATC.GetATCType
     End Function
     ''' -----------------------------------------------------------------------------
     ''' <summary>
@@ -265,7 +265,7 @@ Public Class CATC
     ''' -----------------------------------------------------------------------------
     Public Function GetMagazineType() As MagazineTypeEnum
 
-        Return CType(m_IATC.GetMagazineType, MagazineTypeEnum)
+        Return m_IATC.GetMagazineType
 
     End Function
     ''' -----------------------------------------------------------------------------

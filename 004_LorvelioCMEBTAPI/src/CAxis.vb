@@ -137,13 +137,8 @@ Public Class CAxis
     ''' <returns>Axis Type</returns>
     ''' -----------------------------------------------------------------------------
     Public Function GetAxisType(ByVal enAxisIndex As AxisIndexEnum) As AxisTypeEnum
-        Dim enAxisTypeResult As AxisTypeEnum
-        Dim intAxisType As Integer
-        ' The raw result passes through Integer and becomes AxisTypeEnum by number, with no check
-        ' that a member exists.
-        intAxisType = CInt(m_IAxis.GetAxisType(enAxisIndex))
-        enAxisTypeResult = CType(intAxisType, AxisTypeEnum)
-        Return enAxisTypeResult
+        ' The raw result comes back as AxisTypeEnum by number, with no check that a member exists.
+        Return m_IAxis.GetAxisType(enAxisIndex)
     End Function
     ''' -----------------------------------------------------------------------------
     ''' <summary>
@@ -253,11 +248,9 @@ Public Class CAxis
     ''' <returns>Feedrate type</returns>
     ''' -----------------------------------------------------------------------------
     Public Function GetFeedrateType() As FeedrateTypeEnum
-        Dim intType As Integer
         ' Mapped by number like GetAxisType. An unknown value is returned as an unnamed
         ' FeedrateTypeEnum.
-        intType = CInt(m_IAxis.GetFeedrateType())
-        Return CType(intType, FeedrateTypeEnum)
+        Return m_IAxis.GetFeedrateType()
     End Function
     ''' -----------------------------------------------------------------------------
     ''' <summary>

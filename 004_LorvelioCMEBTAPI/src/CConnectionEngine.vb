@@ -114,12 +114,12 @@ Friend Class CConnectionEngine
         Try
             m_queueEvents = New Queue(Of InvokeVector)
 
-            Dim strever_url As String = "tcp://" & strIPAddress & ":" & CStr(s_intPortNumber) & "/MCEngineURI"
+            Dim strServerUrl As String = "tcp://" & strIPAddress & ":" & CStr(s_intPortNumber) & "/MCEngineURI"
             m_strEncryptionKey = strKey
             setupRemotingChannels(ChannelTypeEnum.TCP)
             Try
-                CheckConnection(strever_url)
-                ActivateRemoteObjects(strever_url)
+                CheckConnection(strServerUrl)
+                ActivateRemoteObjects(strServerUrl)
                 m_strIPAddress = strIPAddress
             Catch excpt As Exception
                 ChannelServices.UnregisterChannel(m_tcpChannel)
@@ -136,11 +136,11 @@ Friend Class CConnectionEngine
         Try
             m_queueEvents = New Queue(Of InvokeVector)
 
-            Dim strever_url As String = "ipc://MCEngineIPCChannel/MCEngineURI"
+            Dim strServerUrl As String = "ipc://MCEngineIPCChannel/MCEngineURI"
             setupRemotingChannels(ChannelTypeEnum.IPC)
             Try
-                CheckConnection(strever_url)
-                ActivateRemoteObjects(strever_url)
+                CheckConnection(strServerUrl)
+                ActivateRemoteObjects(strServerUrl)
                 m_strIPAddress = "localhost"
             Catch excpt As Exception
                 ChannelServices.UnregisterChannel(m_ipcChannel)
@@ -352,7 +352,6 @@ Friend Class CConnectionEngine
     End Sub
     Private Sub ActivateRemoteObjects(ByVal strURL As String)
         m_IATC = CType(Activator.GetObject(GetType(IATC), strURL), IATC)
-        m_IATC = CType(Activator.GetObject(GetType(IATC), strURL), IATC)
         m_IATC2 = CType(Activator.GetObject(GetType(IATC2), strURL), IATC2)
         m_IAxis = CType(Activator.GetObject(GetType(IAxis), strURL), IAxis)
         m_IBallScrew = CType(Activator.GetObject(GetType(IBallScrew), strURL), IBallScrew)
@@ -395,7 +394,7 @@ Friend Class CConnectionEngine
             ' The service calls back with keys, numbers, enums and alarms only, which the low filter
             ' level takes; it refuses the object references and delegates that a peer could send.
             Dim serverProvider As New BinaryServerFormatterSinkProvider()
-            serverProvider.TypeFilterLevel = System.Runtime.Serialization.Formatters.TypeFilterLevel.Low
+            serverProvider.TypeFilterLevel = TypeFilterLevel.Low
 
             If (ct = ChannelTypeEnum.IPC) Then
                 SetupIPCChannel(Properties, clientProvider, serverProvider)

@@ -53,7 +53,7 @@ Public Class CMachineConnection
             testConnection()
             m_isConnected = True
         Else
-            m_objConnectionEngine = CConnectionEngine.getConnectionEngine(m_ipAddress.ToString, m_strKey, m_syncInvokeObject)
+            m_objConnectionEngine = CConnectionEngine.getConnectionEngine(m_ipAddress, m_strKey, m_syncInvokeObject)
             testConnection()
             m_isConnected = True
         End If
@@ -69,9 +69,8 @@ Public Class CMachineConnection
             End If
             ' The starting value only satisfies TryParse's ByRef argument. TryParse overwrites it
             ' and the parsed result is not kept; only the original text is stored.
-            Dim strValue As String = value
             Dim ip As New System.Net.IPAddress(New Byte() {127, 0, 0, 1})
-            If System.Net.IPAddress.TryParse(strValue, ip) Then
+            If System.Net.IPAddress.TryParse(value, ip) Then
                 m_ipAddress = value
             Else
                 Throw (New ApplicationException("The IP address specified is not valid."))

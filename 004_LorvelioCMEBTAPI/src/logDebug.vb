@@ -178,9 +178,7 @@ Friend Class logDebug
         ' loggingType holds the numeric flag value, e.g. "5" means Exception Or Debug. A value
         ' that does not convert throws into the Catch.
         Dim loggingval As String = objRegistryKey.GetValue("loggingType")
-        Dim tempVal As LoggingTypeEnum
-        tempVal = CType(loggingval, LoggingTypeEnum)
-        LoggingType = tempVal
+        LoggingType = CType(loggingval, LoggingTypeEnum)
       Else
         LoggingEnabled = True
         LoggingType = LoggingTypeEnum.Exception Or LoggingTypeEnum.Info
