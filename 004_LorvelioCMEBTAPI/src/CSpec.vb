@@ -71,33 +71,18 @@ Public Class CSpec
     End Function
 
     Public Function GetInterfaceVersion() As String
-        Dim strError As String = ""
-        Dim strMessage As String = ""
-        Dim strMethodName As String = "GetInterfaceVersion"
-        Dim strRetMessage As String = ""
-        Dim intTimeoutSeconds As Integer = 1000
-        Dim strDataOnly As String = ""
-        Dim blnException As Boolean = False
         Dim strReturn As String = ""
 
         Try
             Dim version As System.Version
 
             SyncLock System.Threading.Thread.CurrentThread
-                strError += "("
-                strError += ") - "
-
-                strMessage = String.Format("{0}", "get interface version")
-
                 version = System.Reflection.Assembly.GetExecutingAssembly.GetName().Version
 
                 strReturn = String.Format("{0}.{1}.{2}.{3}", version.Major.ToString, version.Minor.ToString, version.Build.ToString, version.Revision.ToString)
             End SyncLock
 
         Catch e As Exception
-            blnException = True
-        Finally
-            strError += String.Format("Return {0}", strReturn.ToString)
         End Try
 
         Return strReturn
